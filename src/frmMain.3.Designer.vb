@@ -1,0 +1,50 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents btnError As System.Windows.Forms.Button
+    Friend WithEvents lstError As System.Windows.Forms.ListBox
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TaskPToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ErrorListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlignmentToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CascadeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StackToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SideBySideToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SquaredToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MinimizeAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CascadeToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StackToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SideToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SquareToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FindReplaceToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GoToToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents BracketCountToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CommentToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents UnCommentToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FindReplaceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GoToToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InsertDateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InsertMapnameToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BookmarksToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AccumCountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BracketCountToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CommentSelectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UncommentSelectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndentSelectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UnindentSelectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertToLowerCaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AutoBackupManagerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveAsTemplateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ROList As System.Windows.Forms.ToolStripMenuItem
+End Class

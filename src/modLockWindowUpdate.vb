@@ -1,0 +1,33 @@
+Module modLockWindowUpdate
+
+
+    Private Declare Function LockWindowUpdate Lib "user32" (ByVal hWndLock As Integer) As Integer
+    Private Declare Function GetDesktopWindow Lib "user32" () As Integer
+
+    ''' <summary>
+    ''' LockUpdate will freeze the screen by locking all windows
+    ''' So nothing will be updated.
+    ''' </summary>
+    Public Sub LockUpdate(ByVal LockIt As Boolean)
+        Dim lngRet As Long
+        If LockIt Then
+            ' Locking the desktop window stops drawing for every window. Passing 0 releases the
+            ' lock, and only one window can be locked at a time.
+            lngRet = LockWindowUpdate(GetDesktopWindow)
+        Else
+            lngRet = LockWindowUpdate(0&)
+        End If
+    End Sub
+    ''' <summary>
+    ''' Locks only the window with the given handle.
+    ''' </summary>
+    Public Sub LockUpdate(ByVal LockIt As Boolean, ByVal hWnd As Integer)
+        Dim lngRet As Long
+        If LockIt Then
+            lngRet = LockWindowUpdate(hWnd)
+        Else
+            lngRet = LockWindowUpdate(0&)
+        End If
+    End Sub
+
+End Module
