@@ -84,6 +84,7 @@ Public Class frmABManager
             Dim LVItem As ListViewItem
             Dim frmDoc As New frmDoc
             frmDoc.Text = "Untitled Backup"
+            frmDoc.MdiParent = frmMain
             frmDoc.Show()
             frmMain.EnableButtons()
             LVItem = LV.SelectedItems(0)

@@ -125,7 +125,7 @@ Partial Class frmDoc
         Me.RTB.Dock = System.Windows.Forms.DockStyle.Fill
         Me.RTB.Location = New System.Drawing.Point(0, 0)
         Me.RTB.Name = "RTB"
-        Me.RTB.SelectedRTF = "{\rtf1\ansi\ansicpg1252\deff0\deflang1033\uc1 }" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.RTB.SetRTF = "{\rtf1\ansi\ansicpg1252\deff0\deflang1033\uc1 }" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
         Me.RTB.SelectedText = ""
         Me.RTB.SelectionAlignment = CType(0, Long)
         Me.RTB.SelectionColor = System.Drawing.Color.Black

@@ -138,7 +138,7 @@ RESELECT_PATH:
     Public Sub LoadNewDoc(ByVal s As String)
         Dim NewDoc As New frmDoc
         NewDoc.Text = GetMapName(s)
-
+        NewDoc.MdiParent = Me
         NewDoc.Show()
         EnableButtons()
         NewDoc.MapName = GetMapName(s)
