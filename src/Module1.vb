@@ -111,6 +111,8 @@ Partial Public Class TreeViewDataAccess
 
             node.Checked = Checked
             node.Tag = Tag
+            ' The tree's nodes are found by key, which is their text.
+            node.Name = Text
             If Expanded = True Then
                 node.Expand()
             End If

@@ -342,11 +342,11 @@ Public Class frmDoc
                 If list.Items.Count = 0 Then Exit Sub
                 If list.SelectedItem.ToString.Length > 0 Then
                     ' Handling Enter here stops a newline from being added after the completion.
-                    e.Handled = True
+                    e.SuppressKeyPress = True
                     EnterPressed()
                 End If
             ElseIf My.Settings.AutoIndent = True Then
-                e.Handled = True
+                e.SuppressKeyPress = True
                 RTB.AutoIndent()
             End If
         End If

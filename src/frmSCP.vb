@@ -9,7 +9,6 @@ Public Class frmSCP
         frmMain.pnl.Visible = True
         frmMain.tv1.Nodes.Clear()
         TreeViewDataAccess.LoadTreeViewData(frmMain.tv1, frmMainTreeViewSave)
-        frmMain.tv1.SelectedNode = Me.tv1.SelectedNode
         frmMain.tv1.Focus()
         Me.Close()
     End Sub

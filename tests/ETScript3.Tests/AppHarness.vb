@@ -79,6 +79,20 @@ Friend Module AppHarness
         Return main
     End Function
 
+    ''' <summary>
+    ''' Closes the main form as Exit does, with every script unchanged, and starts it again.
+    ''' </summary>
+    Public Function RestartMain() As frmMain
+        For Each child As frmDoc In Forms.frmMain.MdiChildren
+            child.DocumentChanged = False
+        Next
+        Forms.frmMain.Close()
+        Pump()
+        Forms.frmMain.Show()
+        Pump()
+        Return Forms.frmMain
+    End Function
+
     Public Function ActiveDoc() As frmDoc
         Return Forms.frmMain.GetDoc()
     End Function
@@ -91,17 +105,26 @@ Friend Module AppHarness
 
     ''' <summary>
     ''' Runs action and answers every message box it shows with the next of answers; returns the
-    ''' texts the boxes showed.
+    ''' texts the boxes showed. Any other modal dialog is cancelled and listed as "dialog: " and
+    ''' its title.
     ''' </summary>
     Public Function Answering(ByVal action As Action, ByVal ParamArray answers() As DialogResult) As List(Of String)
         Dim texts As New List(Of String)
+        Dim answered As New HashSet(Of Form)
         Using timer As New Windows.Forms.Timer()
             timer.Interval = 20
             AddHandler timer.Tick, Sub()
                                        For Each f As Form In Application.OpenForms
-                                           If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso texts.Count < answers.Length Then
+                                           If answered.Contains(f) Then Continue For
+                                           If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
                                                texts.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                                               f.DialogResult = answers(texts.Count - 1)
+                                               f.DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.Cancel)
+                                               answered.Add(f)
+                                               Exit For
+                                           ElseIf f.Visible AndAlso f.Modal Then
+                                               texts.Add("dialog: " & f.Text)
+                                               f.DialogResult = DialogResult.Cancel
+                                               answered.Add(f)
                                                Exit For
                                            End If
                                        Next
@@ -112,6 +135,25 @@ Friend Module AppHarness
         End Using
         Return texts
     End Function
+
+    ''' <summary>
+    ''' Raises a right mouse button release on control at the point, as a right click ends.
+    ''' </summary>
+    Public Sub RightClick(ByVal control As Control, ByVal at As Point)
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {New MouseEventArgs(MouseButtons.Right, 1, at.X, at.Y, 0)})
+        Pump()
+    End Sub
+
+    ''' <summary>
+    ''' Types through xdotool ("type", text or "key", key names) into the control that has the
+    ''' focus, and lets the program handle the keys.
+    ''' </summary>
+    Public Sub Keyboard(ByVal ParamArray args() As String)
+        Using xdotool As Process = Process.Start("xdotool", String.Join(" ", args))
+            xdotool.WaitForExit()
+        End Using
+        Pump()
+    End Sub
 
     Public Function TempScript(ByVal name As String, ByVal text As String) As String
         Dim path As String = IO.Path.Combine(MapsFolder, name)
