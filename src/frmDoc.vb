@@ -8,7 +8,7 @@ Public Class frmDoc
         ' Failures are shown, logged and swallowed, so the caller is not told whether the load
         ' worked.
         Try
-            RTB.LoadFile(s, RichTextBoxStreamType.PlainText) 'Open the file
+            RTB.Text = IO.File.ReadAllText(s) 'Open the file
         Catch ex As Exception
             MessageBox.Show("An error occured while opening a file." & vbNewLine & vbNewLine & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             WriteLog("An error occured while opening '" & s & "'." & vbNewLine & ex.Message, True)
@@ -159,7 +159,8 @@ Public Class frmDoc
 
             If result = MsgBoxResult.Yes Then
                 ' DocumentSaved picks Save when the document already has a file and Save As
-                ' otherwise.
+                ' otherwise. Both save the active document, so this one is activated first.
+                Me.Activate()
                 If Me.DocumentSaved = True Then
                     frmMain.SaveFile()
                 Else

@@ -66,7 +66,7 @@ Partial Public Class frmMain
                 "Example: 'C:\Program Files\Wolfenstein - Enemy Territory\etmain\maps'"
 RESELECT_PATH:
                 If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    If dlg.SelectedPath.ToString.EndsWith("etmain\maps") = False Then
+                    If dlg.SelectedPath.ToString.Replace("/", "\").EndsWith("etmain\maps") = False Then
                         If MessageBox.Show("Selected path does not end with 'etmain\maps'. Are you sure it is correct?" & vbCrLf & vbCrLf &
                         dlg.SelectedPath, "ETScript 3", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             ' Answering No returns to the folder dialog until the user accepts a
@@ -96,6 +96,10 @@ RESELECT_PATH:
         Else
             Me.WindowState = FormWindowState.Normal
         End If
+
+        'Show the Scriptcommands panel if setting enabled
+        pnl.Visible = My.Settings.ShowTaskPane
+        Splitter1.Visible = My.Settings.ShowTaskPane
 
         'Enable Timer if setting enabled
         If My.Settings.AutoBackup = True Then
@@ -572,7 +576,7 @@ RESELECT_PATH:
     End Sub
 
     Private Sub SaveToolStripButton_Click(sender As Object, e As System.EventArgs) Handles SaveToolStripButton.Click
-        SaveAsToolStripMenuItem.PerformClick()
+        SaveToolStripMenuItem.PerformClick()
     End Sub
 
     Private Sub CutToolStripButton_Click(sender As Object, e As System.EventArgs) Handles CutToolStripButton.Click

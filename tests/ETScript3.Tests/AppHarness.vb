@@ -62,7 +62,7 @@ Friend Module AppHarness
         Dim main As frmMain = Forms.frmMain
         If Not main.Visible Then
             IO.Directory.CreateDirectory(MapsFolder)
-            Settings.Reload()
+            Settings.Reset()
             Settings.WolfPath = MapsFolder
             Settings.LoadPrev = False
             Settings.LoadTemplate = True
@@ -104,29 +104,38 @@ Friend Module AppHarness
     End Sub
 
     ''' <summary>
-    ''' Runs action and answers every message box it shows with the next of answers; returns the
-    ''' texts the boxes showed. Any other modal dialog is cancelled and listed as "dialog: " and
-    ''' its title.
+    ''' Runs action and answers each message box or modal dialog it shows with the next of answers:
+    ''' a DialogResult, or a path that a file or folder dialog then returns with OK (Cancel when the
+    ''' answers have run out). Returns what each showed: a message box's text, or "dialog: " with a
+    ''' dialog's title and the folder a file dialog starts in.
     ''' </summary>
-    Public Function Answering(ByVal action As Action, ByVal ParamArray answers() As DialogResult) As List(Of String)
+    Public Function Answering(ByVal action As Action, ByVal ParamArray answers() As Object) As List(Of String)
         Dim texts As New List(Of String)
         Dim answered As New HashSet(Of Form)
         Using timer As New Windows.Forms.Timer()
             timer.Interval = 20
             AddHandler timer.Tick, Sub()
+                                       answered.RemoveWhere(Function(shownBefore) Not shownBefore.Visible)
                                        For Each f As Form In Application.OpenForms
-                                           If answered.Contains(f) Then Continue For
-                                           If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
-                                               texts.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                                               f.DialogResult = If(texts.Count <= answers.Length, answers(texts.Count - 1), DialogResult.Cancel)
-                                               answered.Add(f)
-                                               Exit For
-                                           ElseIf f.Visible AndAlso f.Modal Then
+                                           If answered.Contains(f) OrElse Not f.Visible OrElse Not (f.Modal OrElse f.GetType().Name = "MessageBoxForm") Then Continue For
+                                           answered.Add(f)
+                                           Dim answer As Object = If(texts.Count < answers.Length, answers(texts.Count), DialogResult.Cancel)
+                                           If f.GetType().Name = "MessageBoxForm" Then
+                                               texts.Add(CStr(PrivateField(f.GetType(), "msgbox_text").GetValue(f)))
+                                           ElseIf f.GetType().Name = "DialogForm" Then
+                                               Dim dialog As Object = PrivateField(f.GetType(), "owner").GetValue(f)
+                                               texts.Add("dialog: " & f.Text & If(TypeOf dialog Is FileDialog, " in " & CType(dialog, FileDialog).InitialDirectory, ""))
+                                               If TypeOf answer Is String AndAlso TypeOf dialog Is FolderBrowserDialog Then
+                                                   PrivateField(GetType(FolderBrowserDialog), "selectedPath").SetValue(dialog, answer)
+                                               ElseIf TypeOf answer Is String Then
+                                                   PrivateField(GetType(FileDialog), "fileNames").SetValue(dialog, New String() {answer})
+                                                   PrivateField(GetType(FileDialog), "disable_form_closed_event").SetValue(dialog, True)
+                                               End If
+                                           Else
                                                texts.Add("dialog: " & f.Text)
-                                               f.DialogResult = DialogResult.Cancel
-                                               answered.Add(f)
-                                               Exit For
                                            End If
+                                           f.DialogResult = If(TypeOf answer Is String, DialogResult.OK, answer)
+                                           Exit For
                                        Next
                                    End Sub
             timer.Start()
@@ -134,6 +143,10 @@ Friend Module AppHarness
             timer.Stop()
         End Using
         Return texts
+    End Function
+
+    Private Function PrivateField(ByVal type As Type, ByVal name As String) As Reflection.FieldInfo
+        Return type.GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
     End Function
 
     ''' <summary>
@@ -149,9 +162,14 @@ Friend Module AppHarness
     ''' focus, and lets the program handle the keys.
     ''' </summary>
     Public Sub Keyboard(ByVal ParamArray args() As String)
-        Using xdotool As Process = Process.Start("xdotool", String.Join(" ", args))
-            xdotool.WaitForExit()
-        End Using
+        ' With no window manager, the keyboard goes to the window under the pointer.
+        Dim target As Form = Forms.frmMain
+        Dim center As Point = target.PointToScreen(New Point(target.ClientSize.Width \ 2, target.ClientSize.Height \ 2))
+        For Each command As String In {"mousemove " & center.X & " " & center.Y, String.Join(" ", args)}
+            Using xdotool As Process = Process.Start("xdotool", command)
+                xdotool.WaitForExit()
+            End Using
+        Next
         Pump()
     End Sub
 
