@@ -5,10 +5,9 @@ Public Class frmABManager
         ' This throws if the AutoBackups folder does not exist.
         Dim sDirArr() As String = IO.Directory.GetDirectories(AppDataPath & "\AutoBackups\")
         For Each sMapDir In sDirArr
-            ' The folder name is the text after the last backslash: InStrRev gives its 1-based
-            ' position, which as a 0-based start skips the backslash itself, so
-            ' "...\AutoBackups\Map1" adds "Map1". Folders with no files are not listed.
-            If IO.Directory.GetFiles(sMapDir).Length > 0 Then cmbMaps.Items.Add(sMapDir.Substring(InStrRev(sMapDir, "\"), sMapDir.Length - InStrRev(sMapDir, "\")))
+            ' The folder name is the last part of its path, so "...\AutoBackups\Map1" adds "Map1".
+            ' Folders with no files are not listed.
+            If IO.Directory.GetFiles(sMapDir).Length > 0 Then cmbMaps.Items.Add(IO.Path.GetFileName(sMapDir))
         Next sMapDir
         btnRefresh.Enabled = False
 
@@ -118,7 +117,7 @@ Public Class frmABManager
                 cmbMaps.Items.Clear()
                 sDirArr = IO.Directory.GetDirectories(AppDataPath & "\AutoBackups\")
                 For Each sMapDir In sDirArr
-                    If IO.Directory.GetFiles(sMapDir).Length > 0 Then cmbMaps.Items.Add(sMapDir.Substring(InStrRev(sMapDir, "\"), sMapDir.Length - InStrRev(sMapDir, "\")))
+                    If IO.Directory.GetFiles(sMapDir).Length > 0 Then cmbMaps.Items.Add(IO.Path.GetFileName(sMapDir))
                 Next sMapDir
             End If
             btnRefresh.PerformClick()
@@ -145,7 +144,7 @@ Public Class frmABManager
                 cmbMaps.Items.Clear()
                 sDirArr = IO.Directory.GetDirectories(AppDataPath & "\AutoBackups\")
                 For Each sMapDir In sDirArr
-                    If IO.Directory.GetFiles(sMapDir).Length > 0 Then cmbMaps.Items.Add(sMapDir.Substring(InStrRev(sMapDir, "\"), sMapDir.Length - InStrRev(sMapDir, "\")))
+                    If IO.Directory.GetFiles(sMapDir).Length > 0 Then cmbMaps.Items.Add(IO.Path.GetFileName(sMapDir))
                 Next sMapDir
                 btnRefresh.PerformClick()
             End If
