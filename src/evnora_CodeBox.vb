@@ -648,7 +648,8 @@ Public Class evnora_CodeBox
             ' colors never enter the editor. Coloring then comes only from ParseText.
             RTF.Paste(DataFormats.GetFormat(DataFormats.Text))
         Else
-            RTF.Paste()
+            ' Mono's RichTextBox ends pasted RTF with a line break, so text is pasted as text.
+            RTF.Paste(DataFormats.GetFormat(DataFormats.Text))
         End If
 
         'STYLIZE CODE IF PROPER PROPERTIES ARE True
@@ -780,7 +781,9 @@ Public Class evnora_CodeBox
 
     Public Function Find(ByVal TextToFind As String, ByVal StartPosition As Integer, ByVal EndPosition As Integer, ByVal Options As System.Windows.Forms.RichTextBoxFinds) As Integer
         'FIND TEXT IN THE RICHTEXTBOX
-        Return RTF.Find(TextToFind, StartPosition, EndPosition, Options)
+        Find = RTF.Find(TextToFind, StartPosition, EndPosition, Options)
+        ' Mono's RichTextBox finds without selecting; the match is selected as on Windows.
+        If Find <> -1 Then RTF.Select(Find, TextToFind.Length)
     End Function
 
     Public Function FirstVisibleLine() As Integer

@@ -305,6 +305,8 @@ Public Class frmDoc
         If e.KeyCode = Keys.ControlKey Then CtrlDown = True : e.Handled = True
 
         If e.KeyCode = Keys.Tab Then
+            ' Mono inserts the tab on KeyDown unless it is handled here.
+            e.Handled = True
             If e.Shift = True Then
                 RTB.BackTab()
             Else

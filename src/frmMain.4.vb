@@ -466,7 +466,7 @@ Partial Public Class frmMain
             BMExist = False
             index = -1
             For i As Integer = 0 To col.Count - 1
-                If col.Item(i).StartsWith(doc.MapName + "|") Then
+                If col.Item(i).StartsWith(LCase(doc.MapName) + "|") Then
                     BMExist = True
                     index = i
                     Exit For
@@ -479,7 +479,7 @@ Partial Public Class frmMain
             Else
                 ' A new entry is built in the form-level arrBM, which must hold six elements (name
                 ' plus five slots).
-                arrBM(0) = doc.MapName
+                arrBM(0) = LCase(doc.MapName)
                 For i As Integer = 1 To 5
                     arrBM(i) = ""
                 Next
