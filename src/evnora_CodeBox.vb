@@ -1214,7 +1214,7 @@ Keep_Searching:
                     TabCount += 1
                 End While
             Else
-                RTF.SelectedText = vbNewLine
+                RTF.SelectedText = vbLf
                 Exit Sub
             End If
 
@@ -1225,7 +1225,7 @@ Keep_Searching:
             Dim cursorOffset As Integer = FBrace - FrstIndex
 
             If cursorOffset = 0 Then
-                RTF.SelectedText = vbNewLine
+                RTF.SelectedText = vbLf
                 Exit Sub
             Else
                 ' The slice starts at the character left of the caret. When it is blank, the
@@ -1249,10 +1249,10 @@ Keep_Searching:
                 previousLine += vbTab
             Next
 
-            RTF.SelectedText = vbNewLine & previousLine
+            RTF.SelectedText = vbLf & previousLine
         Else
             'if the current line is the first one. Only add a new line to the text.
-            RTF.SelectedText = vbNewLine
+            RTF.SelectedText = vbLf
         End If
     End Sub
 
@@ -1547,7 +1547,7 @@ Keep_Searching:
 
             'Insert open brace and newline character
             .SelectionLength = 0
-            .SelectedText = "{" & vbNewLine
+            .SelectedText = "{" & vbLf
             'Insert proper tabbing
 
             For braceC = 0 To count
@@ -1556,7 +1556,7 @@ Keep_Searching:
 
             'Insert closing brace with blank line before it
 
-            .SelectedText = vbNewLine
+            .SelectedText = vbLf
             'Insert proper tabbing
 
             For braceC = 0 To (count - 1)
