@@ -42,12 +42,13 @@ Namespace My
         End Property
 
         ''' <summary>
-        ''' Mono writes a StringCollection only when its value is assigned, not when it is changed
-        ''' in place, so each collection is assigned to itself before saving.
+        ''' Mono writes a value only when it has been assigned: a setting still at its default is
+        ''' written empty, and a StringCollection changed in place is not written. So each value is
+        ''' assigned to itself before saving.
         ''' </summary>
         Public Overrides Sub Save()
             For Each value As Global.System.Configuration.SettingsPropertyValue In Me.PropertyValues
-                If TypeOf value.PropertyValue Is Global.System.Collections.Specialized.StringCollection Then value.PropertyValue = value.PropertyValue
+                value.PropertyValue = value.PropertyValue
             Next
             MyBase.Save()
         End Sub

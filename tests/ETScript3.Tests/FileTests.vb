@@ -11,8 +11,10 @@ Public Class FileTests
     Public Sub FirstStartAsksForTheMapsFolderUntilOneIsAcceptedAndOpenStartsThere()
         OnUI(Sub()
                  StartMain()
-                 Settings.WolfPath = ""
-                 Settings.Save()
+                 For Each saved As String In IO.Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", IO.SearchOption.AllDirectories).Where(Function(f) f.Contains("ETScript3.Tests"))
+                     IO.File.Delete(saved)
+                 Next
+                 Settings.Reload()
                  Dim elsewhere As String = IO.Path.GetTempPath()
                  Dim shown = Answering(Sub() RestartMain(), DialogResult.OK, elsewhere, DialogResult.No, MapsFolder)
                  Assert.Equal(4, shown.Count)
@@ -22,6 +24,7 @@ Public Class FileTests
                  Assert.StartsWith("dialog: ", shown(3))
                  Settings.Reload()
                  Assert.Equal(MapsFolder, Settings.WolfPath)
+                 Assert.Equal("dd-MM-yyyy", Settings.DateFormat)
                  shown = Answering(Sub() Forms.frmMain.OpenToolStripMenuItem.PerformClick(), DialogResult.Cancel)
                  Assert.Equal("dialog: Open Script File in " & MapsFolder, shown.Single())
              End Sub)
