@@ -47,6 +47,9 @@ Public Class TypingPanesOptionsTests
                  Settings.TypeBrack = False
                  Settings.Save()
                  Assert.Equal("x{", d.RTB.Text)
+                 d.RTB.Text = ""
+                 Keyboard("type", "[")
+                 Assert.Equal("[", d.RTB.Text)
              End Sub)
     End Sub
 
