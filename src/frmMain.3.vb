@@ -652,7 +652,7 @@ RESELECT_PATH:
             ' A template.txt in the application data folder takes precedence over the built-in
             ' template.
             If IO.File.Exists(AppDataPath & "\template.txt") Then
-                NewDoc.RTB.LoadFile(AppDataPath & "\template.txt", RichTextBoxStreamType.PlainText)
+                NewDoc.RTB.Text = IO.File.ReadAllText(AppDataPath & "\template.txt")
             Else
                 NewDoc.RTB.Text = My.Resources.def_template
             End If

@@ -108,17 +108,16 @@ Public Class CommandReferenceTests
     Public Sub NewLoadsTheSavedTemplateAndRevertBringsTheDefaultBack()
         OnUI(Sub()
                  Dim main As frmMain = StartMain()
-                 Dim builtIn As String = ActiveDoc().RTB.Text
-                 Assert.StartsWith("game_manager", builtIn)
-                 ActiveDoc().RTB.Text = "// my template" & vbLf & "game_manager" & vbLf & "{" & vbLf & "}" & vbLf
+                 Dim template As String = "// my template" & vbLf & "game_manager" & vbLf & "{" & vbLf & "}" & vbLf
+                 ActiveDoc().RTB.Text = template
                  main.SaveAsTemplateToolStripMenuItem1.PerformClick()
                  main.NewToolStripMenuItem.PerformClick()
                  Pump()
-                 Assert.StartsWith("// my template", ActiveDoc().RTB.Text)
+                 Assert.Equal(template, ActiveDoc().RTB.Text)
                  Answering(Sub() main.RevertToDefaultToolStripMenuItem.PerformClick(), DialogResult.Yes)
                  main.NewToolStripMenuItem.PerformClick()
                  Pump()
-                 Assert.Equal(builtIn.TrimEnd(), ActiveDoc().RTB.Text.TrimEnd())
+                 Assert.Equal(ETScript3.My.Resources.def_template, ActiveDoc().RTB.Text)
              End Sub)
     End Sub
 End Class
