@@ -209,6 +209,13 @@ RESELECT_PATH:
         End If
     End Sub
 
+    Private Sub EditToolStripMenuItem_DropDownClosed(sender As Object, e As System.EventArgs) Handles EditToolStripMenuItem.DropDownClosed
+        ' The toolbar and the document's context menu forward to Cut and Copy with PerformClick,
+        ' which does nothing on a disabled item, so both are enabled again once the menu closes.
+        CutToolStripMenuItem.Enabled = True
+        CopyToolStripMenuItem.Enabled = True
+    End Sub
+
     Private Sub UndoToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles UndoToolStripMenuItem.Click
         Dim child As frmDoc = CType(GetDoc(), frmDoc)
         If Not child Is Nothing Then
