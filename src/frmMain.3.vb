@@ -226,7 +226,17 @@ RESELECT_PATH:
     Private Sub RedoToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles RedoToolStripMenuItem.Click
         Dim child As frmDoc = CType(GetDoc(), frmDoc)
         If Not child Is Nothing Then
-            child.RTB.RTF.Redo()
+            ' Mono's Redo throws on a line break the program inserted and leaves the document
+            ' broken, so the text is put back as it was before the Redo, with no undo steps left.
+            Dim text As String = child.RTB.Text
+            Dim caret As Integer = child.RTB.SelectionStart
+            Try
+                child.RTB.RTF.Redo()
+            Catch ex As NullReferenceException
+                child.RTB.Text = text
+                child.RTB.SelectionStart = caret
+                child.RTB.RTF.ClearUndo()
+            End Try
         End If
     End Sub
 

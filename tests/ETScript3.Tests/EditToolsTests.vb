@@ -26,6 +26,12 @@ Public Class EditToolsTests
                  Assert.Equal("", d.RTB.Text)
                  Forms.frmMain.RedoToolStripMenuItem.PerformClick()
                  Assert.Equal("wait", d.RTB.Text)
+                 Keyboard("key", "End", "Return", "type", "halt")
+                 Forms.frmMain.UndoToolStripMenuItem.PerformClick()
+                 Forms.frmMain.UndoToolStripMenuItem.PerformClick()
+                 Forms.frmMain.RedoToolStripMenuItem.PerformClick()
+                 Forms.frmMain.RedoToolStripMenuItem.PerformClick()
+                 Assert.Equal("wait", d.RTB.Text)
              End Sub)
     End Sub
 
