@@ -64,6 +64,8 @@ Module modRTF_Net
             Else
                 rtf.SelectionStart = SendMessage(rtf.Handle.ToInt32, EM_LINEINDEX, LineNumber - 1, 0)
                 If LinePosition = LinePosition.LinePosition_End Then rtf.SelectionStart = rtf.SelectionStart + LineLength(rtf)
+                ' Mono keeps the length of the last selection when SelectionStart is set.
+                rtf.SelectionLength = 0
             End If
         Else
             MessageBox.Show("Not a valid line number", "Not Valid", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)

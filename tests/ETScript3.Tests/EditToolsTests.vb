@@ -171,6 +171,11 @@ Public Class EditToolsTests
                  goToForm.btnOK.PerformClick()
                  Assert.Equal("door", d.RTB.SelectedText)
                  Assert.Equal(Script.IndexOf("door"), d.RTB.SelectionStart)
+                 goToForm.TabControl1.SelectedIndex = 0
+                 goToForm.txtLine.Text = "3"
+                 goToForm.btnOK.PerformClick()
+                 Assert.Equal(0, d.RTB.SelectionLength)
+                 goToForm.TabControl1.SelectedIndex = 1
                  goToForm.cmbName.Text = "window"
                  Dim shown = Answering(Sub() goToForm.btnOK.PerformClick(), DialogResult.OK)
                  Assert.StartsWith("Scriptname 'window' could not been found", shown.Single())
