@@ -395,12 +395,10 @@ Partial Public Class frmMain
                     Exit For
                 End If
             Next
-            If BMExist = False Then
-                mnuBM_Load.Enabled = False
-                Exit Sub
-            End If
-            mnuBM_Load.Enabled = True
-            arrBM = My.Settings.BM.Item(index).Split("|")
+            ' A map without an entry gets five empty slots, so no slot or its shortcut key keeps
+            ' the lines of the map shown before.
+            mnuBM_Load.Enabled = BMExist
+            arrBM = If(BMExist, My.Settings.BM.Item(index), LCase(doc.MapName) & "|||||").Split("|")
             If arrBM(1) <> "" Then
                 mnuBM_L1.Enabled = True
                 mnuBM_L1.Text = "Slot 1 - (" + CStr(CDbl(arrBM(1)) + 1) + ")"

@@ -245,6 +245,8 @@ Public Class EditToolsTests
                  Assert.True(main.mnuBM_Load.Enabled)
                  Assert.Equal("Slot 2 - (10)", main.mnuBM_L2.Text)
                  Assert.Equal("9", d.RTB.BMLines(2))
+                 Answering(Sub() main.OpenToolStripMenuItem.PerformClick(), TempScript("Unmarked.script", Script))
+                 Assert.False(main.mnuBM_Load.Enabled Or main.mnuBM_L2.Enabled)
                  main = RestartMain()
                  main.RO_Clear.PerformClick()
                  Answering(Sub() main.OpenToolStripMenuItem.PerformClick(), path)
