@@ -1279,8 +1279,8 @@ Keep_Searching:
             'Get the starting position of the selected text
             c = .SelectionStart
 
-            'Get the length of the selected text
-            start = .SelectionLength
+            'Get the length of the selected text (Mono's SelectionLength counts each line break as two)
+            start = .SelectedText.Length
 
             'Find out what the starting line number is
             sline = .GetLineFromCharIndex(c)
@@ -1338,7 +1338,7 @@ Keep_Searching:
         'Get selection length and position
         With RTF
             c = .SelectionStart
-            start = .SelectionLength
+            start = .SelectedText.Length
             sline = .GetLineFromCharIndex(c)
             eline = .GetLineFromCharIndex(c + start - 1)
 
@@ -1395,7 +1395,7 @@ Keep_Searching:
 
         With RTF
             c = .SelectionStart
-            start = .SelectionLength
+            start = .SelectedText.Length
             sline = .GetLineFromCharIndex(c)
             eline = .GetLineFromCharIndex(c + start - 1)
 
@@ -1452,7 +1452,7 @@ Keep_Searching:
         'Get selection length and position
         With RTF
             c = .SelectionStart
-            start = .SelectionLength
+            start = .SelectedText.Length
             sline = .GetLineFromCharIndex(c)
             eline = .GetLineFromCharIndex(c + start - 1)
 
