@@ -936,6 +936,8 @@ Public Class evnora_CodeBox
         'LOOP THROUGH EACH VISIBLE LINE AND PRINT IT TO THE GRAPHICS AND LINE NUMBER PANEL
         While (LineNumber <= (TotalLines))
             Dim Bookmarked As Boolean = False
+            ' Each number is drawn level with the first character of its line in RTF.
+            y = RTF.GetPositionFromCharIndex(RTF.GetFirstCharIndexFromLine(LineNumber - 1)).Y
 
             'CHECK BOOKMARK ARRAY TO SEE IF THE LINE SHOULD BE BOLDED
             For i As Integer = 1 To 5
@@ -955,11 +957,6 @@ Public Class evnora_CodeBox
                 g.DrawString(CStr(LineNumber), Panel_LineNumbers.Font, m_Sidebar_Brush, 3, y)
             End If
             LineNumber += 1
-            ' Rows advance by the sidebar font height plus 1, independent of the editor's line
-            ' height. The numbers line up with the text only while those heights agree.
-            ' Example: with a font height of 12 on a 150-pixel panel, rows are drawn at y = 1,
-            ' 14, …, 131, which is 11 labels.
-            y += Panel_LineNumbers.Font.Height + 1
 
             'STOP PRINTING LINE NUMBERS AFTER THE PANEL IS FILLED
             If (y > (Panel_LineNumbers.DisplayRectangle.Height - 15)) Then

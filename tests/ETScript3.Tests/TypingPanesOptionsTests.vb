@@ -61,6 +61,25 @@ Public Class TypingPanesOptionsTests
                  Pump()
                  Assert.True(d.RTB.FirstVisibleLine() > 150)
                  Assert.Equal(199, d.RTB.LineNumber())
+                 Dim margin As Panel = d.RTB.Panel_LineNumbers
+                 Using shown As New Bitmap(margin.Width, margin.Height)
+                     margin.DrawToBitmap(shown, New Rectangle(0, 0, margin.Width, margin.Height))
+                     ' The first row of each number drawn in the margin, found by its dark pixels.
+                     Dim tops As New List(Of Integer)
+                     Dim lastInk As Integer = -10
+                     For row As Integer = 0 To shown.Height - 1
+                         Dim y As Integer = row
+                         If Enumerable.Range(0, shown.Width).Any(Function(x) shown.GetPixel(x, y).GetBrightness() < 0.4) Then
+                             If y - lastInk > 3 Then tops.Add(y)
+                             lastInk = y
+                         End If
+                     Next
+                     Dim lineTop = Function(i As Integer) d.RTB.RTF.GetPositionFromCharIndex(d.RTB.RTF.GetFirstCharIndexFromLine(d.RTB.FirstVisibleLine() + i)).Y
+                     Assert.True(tops.Count > 15, String.Join(",", tops))
+                     For i As Integer = 1 To tops.Count - 1
+                         Assert.True(Math.Abs(tops(i) - lineTop(i) - (tops(1) - lineTop(1))) <= 1, String.Join(",", tops))
+                     Next
+                 End Using
                  Assert.True(d.RTB.Panel_LineNumbers.Visible)
                  Settings.DrawLineNumbers = False
                  Settings.Save()
