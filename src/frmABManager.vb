@@ -183,10 +183,8 @@ Public Class frmABManager
             lv2 = CType(y, ListViewItem)
 
             If Me.SortColumn <> 0 Then
-                ' The sub item's ToString adds the same prefix to every item, so the order still
-                ' follows the shown text.
-                text1 = CStr(lv1.SubItems(Me.SortColumn).ToString)
-                text2 = CStr(lv2.SubItems(Me.SortColumn).ToString)
+                text1 = CStr(lv1.SubItems(Me.SortColumn).Text)
+                text2 = CStr(lv2.SubItems(Me.SortColumn).Text)
             Else
                 text1 = CStr(lv1.Text)
                 text2 = CStr(lv2.Text)

@@ -80,17 +80,21 @@ Public Class AutoBackupTests
         OnUI(Sub()
                  Dim main As frmMain = StartWithBackups("Managed", ".bak")
                  Tick(main)
-                 ActiveDoc().RTB.SelectedText = "// second" & vbLf
+                 ActiveDoc().RTB.Text = "// second" & vbLf
                  Tick(main)
                  main.AutoBackupManagerToolStripMenuItem.PerformClick()
                  Pump()
                  Dim manager As frmABManager = Forms.frmABManager
+                 Dim clickColumn = Sub(column As Integer) GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(manager.LV, {New ColumnClickEventArgs(column)})
                  Assert.Contains("Managed", manager.cmbMaps.Items.Cast(Of String)())
                  manager.cmbMaps.SelectedItem = "Managed"
                  Assert.Equal({"Managed_0.bak", "Managed_1.bak"}, manager.LV.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
                  Assert.EndsWith(" kB", manager.LV.Items(0).SubItems(1).Text)
-                 GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(manager.LV, {New ColumnClickEventArgs(0)})
+                 clickColumn(0)
                  Assert.Equal({"Managed_0.bak", "Managed_1.bak"}, manager.LV.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                 clickColumn(1)
+                 Assert.Equal({"Managed_1.bak", "Managed_0.bak"}, manager.LV.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                 clickColumn(0)
 
                  manager.LV.Items(1).Selected = True
                  manager.btnOpen.PerformClick()
