@@ -643,7 +643,8 @@ Public Class evnora_CodeBox
         UndoHistoryPosition = RTF.SelectionStart
 
         'PASTE THE CONTENTS OF THE CLIPBOARD INTO THE RICHTEXTBOX
-        If Clipboard.GetDataObject.GetDataPresent(DataFormats.Html, False) = True Then
+        ' Mono's GetDataObject returns Nothing while the clipboard is empty, which ContainsData allows for.
+        If Clipboard.ContainsData(DataFormats.Html) = True Then
             ' HTML clipboard data is pasted as plain text, so the source page's fonts and
             ' colors never enter the editor. Coloring then comes only from ParseText.
             RTF.Paste(DataFormats.GetFormat(DataFormats.Text))
