@@ -1,6 +1,7 @@
 Public Class frmOptions
     ''' <summary>
-    ''' Each control's handler sets this by comparing that control with its stored setting.
+    ''' Each control's handler sets this when that control differs from its stored setting, and
+    ''' otherwise from OptionsChanged, so setting one control back keeps a change made in another.
     ''' LoadOptions and SaveOptions clear it, and FormClosing reads it.
     ''' </summary>
     Dim Changed As Boolean = False
@@ -176,6 +177,20 @@ Public Class frmOptions
         End With
     End Sub
 
+    ''' <summary>
+    ''' True while a control with a change handler, or the pending font or color, differs from
+    ''' what SaveOptions would store in its place.
+    ''' </summary>
+    Private Function OptionsChanged() As Boolean
+        With My.Settings
+            Return txtWolfPath.Text <> .WolfPath Or chkLoadTemplate.Checked <> .LoadTemplate Or chkShowTaskPane.Checked <> .ShowTaskPane _
+                Or chkAskCloseAll.Checked <> .AskCloseAll Or chkLoadPrev.Checked <> .LoadPrev Or chkAutoIndent.Checked <> .AutoIndent _
+                Or chkBlockIndent.Checked <> .BlockIndent Or chkIntellisense.Checked <> .Intellisense Or chkTypeBrack.Checked <> .TypeBrack _
+                Or chkDrawLineNumbers.Checked <> .DrawLineNumbers Or Not .Font.Equals(fFont) Or fColor.ToArgb <> .FontColor.ToArgb _
+                Or If(cmbDateFormat.Text = "Custom*", txtDateFormat.Text, cmbDateFormat.Text) <> .DateFormat
+        End With
+    End Function
+
     Private Sub btnDefaultPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDefaultPath.Click
         ' This fixed path is filled in as-is and is not checked for existence.
         txtWolfPath.Text = "C:\Program Files\Wolfenstein - Enemy Territory\etmain\maps"
@@ -196,7 +211,7 @@ Public Class frmOptions
         If txtWolfPath.Text <> My.Settings.WolfPath Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -204,7 +219,7 @@ Public Class frmOptions
         If chkLoadTemplate.Checked <> My.Settings.LoadTemplate Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -212,7 +227,7 @@ Public Class frmOptions
         If chkShowTaskPane.Checked <> My.Settings.ShowTaskPane Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -220,7 +235,7 @@ Public Class frmOptions
         If chkAskCloseAll.Checked <> My.Settings.AskCloseAll Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -228,7 +243,7 @@ Public Class frmOptions
         If cmbDateFormat.Text <> My.Settings.DateFormat Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
 
         ' Presets are previewed here. A custom format is previewed from txtDateFormat_TextChanged
@@ -264,7 +279,7 @@ Public Class frmOptions
         If chkLoadPrev.Checked <> My.Settings.LoadPrev Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -272,7 +287,7 @@ Public Class frmOptions
         If chkAutoIndent.Checked <> My.Settings.AutoIndent Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -280,7 +295,7 @@ Public Class frmOptions
         If chkBlockIndent.Checked <> My.Settings.BlockIndent Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -288,7 +303,7 @@ Public Class frmOptions
         If chkIntellisense.Checked <> My.Settings.Intellisense Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -296,7 +311,7 @@ Public Class frmOptions
         If chkTypeBrack.Checked <> My.Settings.TypeBrack Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -304,14 +319,15 @@ Public Class frmOptions
         If chkDrawLineNumbers.Checked <> My.Settings.DrawLineNumbers Then
             Changed = True
         Else
-            Changed = False
+            Changed = OptionsChanged()
         End If
     End Sub
 
     Private Sub btnFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFont.Click
-        ' The dialog opens on the pending font. fFont and fColor are written to the settings only
-        ' by SaveOptions.
+        ' The dialog opens on the pending font and color. fFont and fColor are written to the
+        ' settings only by SaveOptions.
         fd.Font = fFont
+        fd.Color = fColor
         fd.ShowColor = True
         If fd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             fFont = fd.Font
@@ -321,6 +337,7 @@ Public Class frmOptions
             ' CInt rounds the point size, so 10.5 points shows as "10". LoadOptions shows the size
             ' without rounding.
             txtFont.Text = fFont.Name.ToString + " , " + CInt(fFont.SizeInPoints).ToString
+            Changed = OptionsChanged()
         End If
     End Sub
 
@@ -331,5 +348,6 @@ Public Class frmOptions
         txtFont.Font = fFont
         txtFont.ForeColor = fColor
         txtFont.Text = fFont.Name.ToString + " , " + CInt(fFont.SizeInPoints).ToString
+        Changed = OptionsChanged()
     End Sub
 End Class

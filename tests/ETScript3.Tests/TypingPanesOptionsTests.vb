@@ -195,6 +195,11 @@ Public Class TypingPanesOptionsTests
                  Assert.True(main.Timer1.Enabled)
                  Assert.Equal(7 * 60 * 1000, main.Timer1.Interval)
 
+                 options.txtWolfPath.Text = "elsewhere"
+                 options.chkLoadPrev.Checked = Not options.chkLoadPrev.Checked
+                 options.chkLoadPrev.Checked = Not options.chkLoadPrev.Checked
+                 Assert.Single(Answering(Sub() options.btnCancel.PerformClick(), DialogResult.Cancel))
+                 options.txtWolfPath.Text = MapsFolder
                  options.chkAskCloseAll.Checked = True
                  shown = Answering(Sub() options.btnCancel.PerformClick(), DialogResult.Cancel)
                  Assert.Equal("One or more options have changed. Do you want to save the options?", shown.Single())
@@ -226,7 +231,10 @@ Public Class TypingPanesOptionsTests
                  Assert.Equal(Color.Maroon, ActiveDoc().RTB.TextEditor_NormalTextColor)
                  main.OptionsToolStripMenuItem.PerformClick()
                  Forms.frmOptions.TabControl1.SelectedIndex = 1
+                 Answering(Sub() Forms.frmOptions.btnFont.PerformClick(), DialogResult.OK)
+                 Assert.Equal(Color.Maroon.ToArgb(), Forms.frmOptions.txtFont.ForeColor.ToArgb())
                  Forms.frmOptions.btnDefault.PerformClick()
+                 Assert.Single(Answering(Sub() Forms.frmOptions.btnCancel.PerformClick(), DialogResult.Cancel))
                  Forms.frmOptions.btnOK.PerformClick()
                  main.NewToolStripMenuItem.PerformClick()
                  Pump()
