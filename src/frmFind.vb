@@ -200,6 +200,7 @@ Public Class frmFind
         End If
 
         curDoc = GetDoc()
+        If (curDoc Is Nothing) Then Exit Sub
 
         ' Searching up covers the text before the caret and, with the reverse flag, takes the
         ' match nearest to it. Searching down starts after the current selection so the match just
@@ -239,6 +240,7 @@ Public Class frmFind
         End If
 
         curDoc = GetDoc()
+        If (curDoc Is Nothing) Then Exit Sub
 
         If (chkUp.Checked = True) Then
             start = 0
@@ -261,6 +263,7 @@ Public Class frmFind
         Dim start As Long
 
         curDoc = GetDoc()
+        If (curDoc Is Nothing) Then Exit Sub
         With curDoc.RTB
             start = .SelectionStart
 
@@ -299,6 +302,7 @@ Public Class frmFind
         Dim bookBuf As evnora_CodeBox
 
         curDoc = GetDoc()
+        If (curDoc Is Nothing) Then Exit Sub
 
         count = 0
         bookBuf = curDoc.RTB
@@ -332,7 +336,8 @@ Public Class frmFind
     Private Sub frmFind_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Dim curDoc As frmDoc
         curDoc = GetDoc()
-        ' Set on each activation so the title names the document that is active now.
-        Me.Text = "Find & Replace - Searching in '" & curDoc.MapName & "'."
+        ' Set on each activation so the title names the document that is active now. With every
+        ' document closed the title stays as it was.
+        If (curDoc IsNot Nothing) Then Me.Text = "Find & Replace - Searching in '" & curDoc.MapName & "'."
     End Sub
 End Class

@@ -93,6 +93,10 @@ Public Class EditToolsTests
                  find.chkMatchCase.Checked = False
                  find.btnFind1.PerformClick()
                  Assert.Equal(0, d.RTB.SelectionStart)
+                 d.DocumentChanged = False
+                 d.Close()
+                 GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(find, {EventArgs.Empty})
+                 find.btnFind1.PerformClick()
                  find.Close()
              End Sub)
     End Sub
