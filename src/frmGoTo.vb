@@ -30,7 +30,8 @@ Public Class frmGoTo
             ' here.
             If txtLine.Text = "" Then
             Else
-                If CInt(txtLine.Text) < 1 Or CInt(txtLine.Text) > frmDoc.RTB.LineCount Then
+                ' A lone or second dot, or too many digits, is not a number CInt can take.
+                If Not IsNumeric(txtLine.Text) OrElse CDbl(txtLine.Text) < 1 OrElse CDbl(txtLine.Text) > frmDoc.RTB.LineCount Then
                     Beep()
                     txtLine.Text = ""
                     txtLine.Focus()

@@ -170,6 +170,8 @@ Public Class EditToolsTests
                  goToForm.TabControl1.SelectedIndex = 0
                  goToForm.txtLine.Text = "19"
                  Assert.Equal("", goToForm.txtLine.Text)
+                 goToForm.txtLine.Text = "."
+                 Assert.Equal("", goToForm.txtLine.Text)
                  goToForm.txtLine.Text = "12"
                  goToForm.btnOK.PerformClick()
                  Assert.Equal(11, LineOfCaret(d))
