@@ -68,7 +68,8 @@ Public Class frmAccumCount
             i = ox
             chars = d.RTB.Text.ToCharArray
 
-            While lvl <> 0
+            ' An unclosed block runs to the end of the text.
+            While lvl <> 0 And i < chars.Length
                 If chars(i) = "{" Then lvl += 1
                 If chars(i) = "}" Then lvl -= 1
                 i += 1

@@ -283,6 +283,10 @@ Public Class EditToolsTests
                  counter.txtSBN.Text = "window"
                  Dim shown = Answering(Sub() counter.btnRefresh.PerformClick(), DialogResult.OK)
                  Assert.Equal("Scriptblock 'window' could not be found.", shown.Single())
+                 ActiveDoc().RTB.Text = "door" & vbLf & "{" & vbLf & vbTab & "accum 4 set 1" & vbLf
+                 counter.txtSBN.Text = "door"
+                 counter.btnRefresh.PerformClick()
+                 Assert.Equal({"accum 4"}, counter.listLocal.Items.Cast(Of String)().ToArray())
                  counter.Close()
              End Sub)
     End Sub
