@@ -166,6 +166,8 @@ Public Class frmDoc
                 Else
                     frmMain.SaveFileAs()
                 End If
+                ' A Save As that was cancelled leaves the document changed, and it stays open.
+                If Me.DocumentChanged = True Then e.Cancel = True
             ElseIf result = MsgBoxResult.No Then
                 ' Do nothing, let it close
             Else

@@ -116,11 +116,13 @@ Public Class FileTests
                  Answering(Sub() doc.Close(), DialogResult.No)
                  Assert.True(doc.IsDisposed)
                  Assert.Equal(Script, IO.File.ReadAllText(path))
+                 Dim untitled As frmDoc = main.MdiChildren.Cast(Of frmDoc).First(Function(d) d.Text.StartsWith("Untitled"))
+                 untitled.RTB.Text = "// new script"
+                 Answering(Sub() untitled.Close(), DialogResult.Yes, DialogResult.Cancel)
+                 Assert.False(untitled.IsDisposed)
 
                  OpenThroughMenu(main, path)
                  ActiveDoc().RTB.SelectedText = "wait 2" & vbLf
-                 Dim untitled As frmDoc = main.MdiChildren.Cast(Of frmDoc).First(Function(d) d.Text.StartsWith("Untitled"))
-                 untitled.RTB.Text = "// new script"
                  Dim chosen As String = IO.Path.Combine(MapsFolder, "fromexit.script")
                  shown = Answering(Sub() main.ExitToolStripMenuItem.PerformClick(), DialogResult.Yes, chosen, DialogResult.Yes)
                  Assert.True(main.IsDisposed, String.Join(" / ", shown))
