@@ -1283,8 +1283,8 @@ Keep_Searching:
             'Find out what the starting line number is
             sline = .GetLineFromCharIndex(c)
 
-            'Find out what the ending line number is
-            eline = .GetLineFromCharIndex(c + start - 1)
+            'Find out what the ending line number is (with no selection, the caret's line)
+            eline = .GetLineFromCharIndex(c + Math.Max(start - 1, 0))
 
             'Add two slashes to the beginning of each line
             For i = sline To eline
@@ -1338,7 +1338,7 @@ Keep_Searching:
             c = .SelectionStart
             start = .SelectedText.Length
             sline = .GetLineFromCharIndex(c)
-            eline = .GetLineFromCharIndex(c + start - 1)
+            eline = .GetLineFromCharIndex(c + Math.Max(start - 1, 0))
 
             'Loop through each line of the selection, check if it has too slashes
             'remove them if it does
@@ -1539,7 +1539,7 @@ Keep_Searching:
             If (.SelectionStart = 0) Then Exit Sub
 
             'Check how many tabs the previous line has
-            While ((.Text.Substring((.SelectionStart - count - 1), 1)) = vbTab)
+            While (count < .SelectionStart) AndAlso ((.Text.Substring((.SelectionStart - count - 1), 1)) = vbTab)
                 count += 1
             End While
 

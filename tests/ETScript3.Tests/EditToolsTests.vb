@@ -327,6 +327,12 @@ Public Class EditToolsTests
                  Assert.Equal("one" & vbLf & vbTab & "two" & vbLf & vbTab & "three" & vbLf & "four", d.RTB.Text)
                  Keyboard("key", "shift+Tab")
                  Assert.Equal("one" & vbLf & "two" & vbLf & "three" & vbLf & "four", d.RTB.Text)
+                 d.RTB.SelectText(4, 0)
+                 main.CommentSelectionToolStripMenuItem.PerformClick()
+                 Assert.Equal("one" & vbLf & "//two" & vbLf & "three" & vbLf & "four", d.RTB.Text)
+                 d.RTB.SelectText(4, 0)
+                 main.UncommentSelectionToolStripMenuItem.PerformClick()
+                 Assert.Equal("one" & vbLf & "two" & vbLf & "three" & vbLf & "four", d.RTB.Text)
              End Sub)
     End Sub
 End Class

@@ -50,6 +50,10 @@ Public Class TypingPanesOptionsTests
                  d.RTB.Text = ""
                  Keyboard("type", "[")
                  Assert.Equal("[", d.RTB.Text)
+                 d.RTB.Text = vbTab
+                 d.RTB.SelectionStart = 1
+                 Keyboard("type", "{")
+                 Assert.Equal(vbTab & "{" & vbLf & vbTab & vbTab & vbLf & vbTab & "}", d.RTB.Text)
              End Sub)
     End Sub
 
