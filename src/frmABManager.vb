@@ -136,9 +136,9 @@ Public Class frmABManager
                     LVItem = LV.Items(j)
                     IO.File.Delete(AppDataPath & "\AutoBackups\" & sMap & "\" & LVItem.Text)
                 Next j
-                ' Directory.Delete without recursion needs an empty folder, so every listed file
-                ' must be deleted first.
-                IO.Directory.Delete(AppDataPath & "\AutoBackups\" & sMap)
+                ' The folder is deleted with its contents, so a backup written since the list was
+                ' filled goes too.
+                IO.Directory.Delete(AppDataPath & "\AutoBackups\" & sMap, True)
                 cmbMaps.SelectedIndex = -1
                 WriteLog("All AutoBackups deleted by user.", False)
                 cmbMaps.Items.Clear()
@@ -190,8 +190,15 @@ Public Class frmABManager
                 text2 = CStr(lv2.Text)
             End If
 
-            ' Values are compared as text, so sizes and dates sort by character, e.g. "10 kB"
-            ' comes before "9 kB".
+            ' Sizes and creation times are turned into text that sorts by value, so "9 kB" comes
+            ' before "10 kB" and dates sort by time.
+            If Me.SortColumn = 1 Then
+                text1 = CDbl(text1.Replace(" kB", "")).ToString("000000000.00")
+                text2 = CDbl(text2.Replace(" kB", "")).ToString("000000000.00")
+            ElseIf Me.SortColumn = 2 Then
+                text1 = CDate(text1).ToString("yyyyMMddHHmmss")
+                text2 = CDate(text2).ToString("yyyyMMddHHmmss")
+            End If
             If text1 = text2 Then
                 Return 0
             ElseIf text1 > text2 Then

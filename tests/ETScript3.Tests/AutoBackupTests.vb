@@ -79,9 +79,12 @@ Public Class AutoBackupTests
     Public Sub ManagerListsSortsOpensAndDeletesBackups()
         OnUI(Sub()
                  Dim main As frmMain = StartWithBackups("Managed", ".bak")
+                 ActiveDoc().RTB.Text = New String("x"c, 10240)
                  Tick(main)
-                 ActiveDoc().RTB.Text = "// second" & vbLf
+                 ActiveDoc().RTB.Text = "// second" & vbLf & New String("x"c, 2038)
                  Tick(main)
+                 IO.File.SetLastWriteTime(BackupFolder("Managed") & "\Managed_0.bak", New Date(2026, 1, 2))
+                 IO.File.SetLastWriteTime(BackupFolder("Managed") & "\Managed_1.bak", New Date(2025, 12, 31))
                  main.AutoBackupManagerToolStripMenuItem.PerformClick()
                  Pump()
                  Dim manager As frmABManager = Forms.frmABManager
@@ -95,6 +98,9 @@ Public Class AutoBackupTests
                  clickColumn(1)
                  Assert.Equal({"Managed_1.bak", "Managed_0.bak"}, manager.LV.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
                  clickColumn(0)
+                 clickColumn(2)
+                 Assert.Equal({"Managed_1.bak", "Managed_0.bak"}, manager.LV.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+                 clickColumn(0)
 
                  manager.LV.Items(1).Selected = True
                  manager.btnOpen.PerformClick()
@@ -106,6 +112,7 @@ Public Class AutoBackupTests
                  manager.btnDelete.PerformClick()
                  Assert.Equal({"Managed_1.bak"}, Names(BackupFolder("Managed")))
                  Assert.StartsWith("In the AutoBackup Manager", Answering(Sub() manager.btnHelp.PerformClick(), DialogResult.OK).Single())
+                 Tick(main)
                  Dim shown = Answering(Sub() manager.btnDeleteAll.PerformClick(), DialogResult.Yes)
                  Assert.Equal("Are you sure you want to delete all Auto-Backups of map 'Managed'?", shown.Single())
                  Assert.False(IO.Directory.Exists(BackupFolder("Managed")))
