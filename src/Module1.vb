@@ -52,8 +52,8 @@ End Module
 
 Partial Public Class TreeViewDataAccess
     ''' <summary>
-    ''' Shared across every load. ToTreeNode sets tn to the last node marked Selected, and
-    ''' PopulateTree sets n to the index of the last selected root.
+    ''' PopulateTree clears both before each load. ToTreeNode sets tn to the last node marked
+    ''' Selected, and PopulateTree sets n to the index of the last selected root.
     ''' </summary>
     Public Shared n As Integer
     Public Shared tn As TreeNode
@@ -149,6 +149,8 @@ Partial Public Class TreeViewDataAccess
             If Nodes Is Nothing Then Return
             If Nodes.Length = 0 Then Return
 
+            n = -1
+            tn = Nothing
             treeview.BeginUpdate()
 
             For iX = 0 To Nodes.Length - 1

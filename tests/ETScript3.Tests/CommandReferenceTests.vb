@@ -101,6 +101,12 @@ Public Class CommandReferenceTests
                  Assert.True(main.tv1.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Sound and music").IsExpanded)
                  Assert.True(main.tv1.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Movement and animation").IsExpanded)
                  Assert.False(main.tv1.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Events").IsExpanded)
+                 main.tv1.SelectedNode = Nothing
+                 main.btnUndock.PerformClick()
+                 Pump()
+                 Assert.Equal("", Forms.frmSCP.lblUsage.Text)
+                 Forms.frmSCP.btnDock.PerformClick()
+                 Pump()
              End Sub)
     End Sub
 
