@@ -51,9 +51,9 @@ Public Class evnora_CodeBox
     Private UndoFlag As Boolean
     Private UndoHistory As String
     ''' <summary>
-    ''' A value of -1 marks the snapshot as already used by Undo.
+    ''' A value of -1 marks that there is no snapshot, or that Undo has already used it.
     ''' </summary>
-    Private UndoHistoryPosition As Integer
+    Private UndoHistoryPosition As Integer = -1
 
     'GLOBAL VARIABLES FOR THE SIDEBAR
     Dim m_Sidebar_ShowLineNumbers As Boolean = True
@@ -600,6 +600,7 @@ Public Class evnora_CodeBox
 
         'WIPE OUT THE UNDO HISTORY
         UndoHistory = Nothing
+        UndoHistoryPosition = -1
     End Sub
 
     ''' <summary>
@@ -612,6 +613,7 @@ Public Class evnora_CodeBox
 
         'WIPE OUT THE UNDO HISTORY
         UndoHistory = Nothing
+        UndoHistoryPosition = -1
     End Sub
 
     Public Sub LoadFile(ByVal Data As System.IO.Stream, ByVal FileType As System.Windows.Forms.RichTextBoxStreamType)
@@ -620,6 +622,7 @@ Public Class evnora_CodeBox
 
         'WIPE OUT THE UNDO HISTORY
         UndoHistory = Nothing
+        UndoHistoryPosition = -1
     End Sub
 
     Public Sub SaveFile(ByVal Path As String)
