@@ -644,6 +644,8 @@ Public Class evnora_CodeBox
         'SAVE THE CURRENT STATE OF THE RICHTEXTBOX FOR THE UNDO HISTORY
         UndoHistory = RTF.Rtf
         UndoHistoryPosition = RTF.SelectionStart
+        ' The recolored range starts where the text goes in, wherever the caret was at key-up.
+        CurrentPosition = RTF.SelectionStart
 
         'PASTE THE CONTENTS OF THE CLIPBOARD INTO THE RICHTEXTBOX
         ' Mono's GetDataObject returns Nothing while the clipboard is empty, which ContainsData allows for.
@@ -671,6 +673,8 @@ Public Class evnora_CodeBox
         'SAVE THE CURRENT STATE OF THE RICHTEXTBOX FOR THE UNDO HISTORY
         UndoHistory = RTF.Rtf
         UndoHistoryPosition = RTF.SelectionStart
+        ' The recolored range starts where the text goes in, wherever the caret was at key-up.
+        CurrentPosition = RTF.SelectionStart
 
         'PASTE THE CONTENTS OF THE CLIPBOARD INTO THE RICHTEXTBOX
         RTF.Paste(clipFormat)
@@ -742,6 +746,8 @@ Public Class evnora_CodeBox
         'SAVE THE CURRENT STATE OF THE RICHTEXTBOX FOR THE UNDO HISTORY
         UndoHistory = RTF.Rtf
         UndoHistoryPosition = RTF.SelectionStart
+
+        CurrentPosition = RTF.TextLength
 
         'APPEND TEXT TO RICHTEXTBOX
         RTF.AppendText(text)
@@ -1096,9 +1102,9 @@ Public Class evnora_CodeBox
 
         LockUpdate(True)
         If UpdatePositionVariables = True Then
-            ' Pass True only right after a programmatic edit, so the range becomes the last
-            ' key-up caret to the caret now. KeyUp and RecolorCode set both positions
-            ' themselves and pass False.
+            ' Pass True only right after a programmatic edit that set CurrentPosition to where
+            ' its text went in, so the range runs from there to the caret now. KeyUp and
+            ' RecolorCode set both positions themselves and pass False.
             StartPosition = CurrentPosition
             CurrentPosition = RTF.SelectionStart
         End If
