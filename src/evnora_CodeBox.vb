@@ -1024,8 +1024,8 @@ Public Class evnora_CodeBox
 
             'COLOR COMMENTS IF COMMENT CHARACTER IS INSERTED IN THE SELECTION STRING
             x = InStr(.Text, m_TextEditor_CommentCharacter)
-            'CHECK TO SEE IF A LINE OF TEXT HAS A COMMENT CHARACTER
-            If x > 0 Then
+            'CHECK TO SEE IF A LINE OF TEXT HAS A COMMENT CHARACTER (INSTR FINDS AN EMPTY ONE AT 1)
+            If x > 0 And m_TextEditor_CommentCharacter <> "" Then
                 'CHECK TO SEE IF STRINGS ARE PROPERLY FORMATED
                 If InString = False Then
                     'SINCE THERE ARE NO STRINGS, SET INCOMMENT TO TRUE AND HIGHLIGHT THE REST OF THE LINE AS COMMENTS
@@ -1048,7 +1048,7 @@ Public Class evnora_CodeBox
                             ' Every quote flips the state, so a comment character counts only
                             ' when it lies outside quotes.
                             InString = Not InString
-                        ElseIf (c & Mid(.Text, i, (Len(m_TextEditor_CommentCharacter) - 1))) = m_TextEditor_CommentCharacter Then
+                        ElseIf (c & Mid(.Text, i + 1, (Len(m_TextEditor_CommentCharacter) - 1))) = m_TextEditor_CommentCharacter Then
                             If InString = False Then
                                 'FOUND AN UNQUOTED COMMENT CHARACTER. HIGHLINE THE REST OF THE LINE
                                 .Select((i - 1), Len(.Text))
