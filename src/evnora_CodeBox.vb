@@ -1166,11 +1166,8 @@ Public Class evnora_CodeBox
                     Return -1
                 End If
 
-                'If FuncIndex = 1 then 'String' is at start of text
-                If FuncIndex = 1 Then Return 1
-
-                'GET AND PRECEEDING CHARACTERS ASCII CODE
-                PreChar = Mid$(.Text, CInt((FuncIndex - 1)), 1)
+                'GET AND PRECEEDING CHARACTERS ASCII CODE ('String' at the start of text counts as after a NUL)
+                PreChar = If(FuncIndex = 1, vbNullChar, Mid$(.Text, CInt((FuncIndex - 1)), 1))
                 uniCode = Asc(PreChar)
                 ' FuncIndex is 1-based, so as a 0-based character index it points one
                 ' character past the match start. This stays on the same line while sbn is
