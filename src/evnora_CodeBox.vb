@@ -92,7 +92,7 @@ Public Class evnora_CodeBox
     End Sub
 
     Private Sub RTF_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RTF.SelectionChanged
-        Dim fVLine As Integer
+        Dim fVLine As Integer = modRTF_Net.FirstVisibleLine(RTF)
 
         If Me.RTF_FirstVisibleLine < fVLine Then
             Me.RTF_FirstVisibleLine = fVLine
