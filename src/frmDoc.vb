@@ -67,7 +67,7 @@ Public Class frmDoc
 
             Dim pos As Integer = RTB.RTF.GetLineFromCharIndex(RTB.RTF.SelectionStart)
             Dim commpos As Integer = 0
-            If pos > 0 Then
+            If pos < RTB.RTF.Lines.Length Then
                 Dim currline As String = CStr(RTB.RTF.Lines.GetValue(pos))
                 ' commpos is the 1-based column of "//" in the current line, or 0 if the line has
                 ' no comment.
@@ -75,7 +75,8 @@ Public Class frmDoc
             End If
 
 
-            If commpos = 0 Or commpos > RTB.SelectionStart - 1 Then
+            ' The comment column is compared with the caret's column in its line.
+            If commpos = 0 Or commpos > RTB.SelectionStart - RTB.RTF.GetFirstCharIndexFromLine(pos) - 1 Then
                 ' Cancel and blnBackSpace are one-shot flags set in KeyDown. Each one suppresses a
                 ' single pass and is then cleared.
                 If Cancel = True Then Cancel = False : Exit Sub
