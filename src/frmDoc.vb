@@ -212,9 +212,10 @@ Public Class frmDoc
                 If InStrRev(RTB.Text, Chr(10), charPos) > screnPos Then screnPos = InStrRev(RTB.Text, Chr(10), charPos)
             End If
             Dim rtos As Integer = InStr(screnPos + 1, RTB.Text, " ")
-            If InStr(screnPos + 1, RTB.Text, Chr(9)) < rtos And InStr(screnPos + 1, RTB.Text, Chr(9)) > 0 Then rtos = InStr(screnPos + 1, RTB.Text, Chr(9))
-            If InStr(screnPos + 1, RTB.Text, Chr(10)) < rtos And InStr(screnPos + 1, RTB.Text, Chr(10)) > 0 Then rtos = InStr(screnPos + 1, RTB.Text, Chr(10))
-            If InStr(screnPos + 1, RTB.Text, vbNewLine) < rtos And InStr(screnPos + 1, RTB.Text, vbNewLine) > 0 Then rtos = InStr(screnPos + 1, RTB.Text, vbNewLine)
+            ' A tab or line break also ends the word, when it comes first or no space follows.
+            If (InStr(screnPos + 1, RTB.Text, Chr(9)) < rtos Or rtos = 0) And InStr(screnPos + 1, RTB.Text, Chr(9)) > 0 Then rtos = InStr(screnPos + 1, RTB.Text, Chr(9))
+            If (InStr(screnPos + 1, RTB.Text, Chr(10)) < rtos Or rtos = 0) And InStr(screnPos + 1, RTB.Text, Chr(10)) > 0 Then rtos = InStr(screnPos + 1, RTB.Text, Chr(10))
+            If (InStr(screnPos + 1, RTB.Text, vbNewLine) < rtos Or rtos = 0) And InStr(screnPos + 1, RTB.Text, vbNewLine) > 0 Then rtos = InStr(screnPos + 1, RTB.Text, vbNewLine)
             ' Nothing is returned when no separator follows the word.
             If rtos = 0 Then Return Nothing
             ' For "wait 10" with a click inside "wait", screnPos is 0 and rtos is 5, so Mid(1, 4)
