@@ -472,7 +472,8 @@ Public Class frmDoc
     End Sub
 
     Private Sub list_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles list.SelectedIndexChanged
-        ShowIntel(list.SelectedItem.ToString)
+        ' Clearing the items can raise this with no item selected.
+        If Not list.SelectedItem Is Nothing Then ShowIntel(list.SelectedItem.ToString)
     End Sub
     Private Sub list_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles list.VisibleChanged
         If list.Visible = True Then IsShowingIntel = True : Exit Sub
