@@ -942,6 +942,7 @@ Public Class evnora_CodeBox
         ' This fills through g2, which the Paint handler sets to the same Graphics as g. It
         ' must be assigned before DrawLineNumber runs.
         g2.FillRectangle(grad1, rect1)
+        grad1.Dispose()
 
         'LOOP THROUGH EACH VISIBLE LINE AND PRINT IT TO THE GRAPHICS AND LINE NUMBER PANEL
         While (LineNumber <= (TotalLines))
@@ -966,6 +967,7 @@ Public Class evnora_CodeBox
             Else
                 g.DrawString(CStr(LineNumber), Panel_LineNumbers.Font, m_Sidebar_Brush, 3, y)
             End If
+            NewFont.Dispose()
             LineNumber += 1
 
             'STOP PRINTING LINE NUMBERS AFTER THE PANEL IS FILLED

@@ -403,6 +403,7 @@ Public Class frmDoc
         list.Visible = True
         If list.Left + list.Width > RTB.Width Then list.Left = Me.Width - list.Width
         If list.Top + list.Height > Me.Height Then list.Top = Me.Height - list.Height
+        tmp.Dispose()
     End Sub
     Public Sub EnterPressed()
         Dim screnPos As Integer
@@ -460,11 +461,12 @@ Public Class frmDoc
                 panelIntel.Height = linesize + 2
                 panelIntel.Width = panelWidth + 2
                 If panelIntel.Left + panelIntel.Width > RTB.Width Then panelIntel.Left = RTB.Width - panelIntel.Width
-                If panelIntel.Top + panelIntel.Height > RTB.Height Then panelIntel.Top = list.Top + list.Height + panelIntel.Height + 3
+                If panelIntel.Top + panelIntel.Height > RTB.Height Then panelIntel.Top = list.Top - panelIntel.Height - 3
                 lblIntel.Text = Intel
             Else
                 panelIntel.Visible = False
             End If
+            tmp.Dispose()
         End If
     End Sub
     Private Sub list_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles list.DoubleClick
@@ -494,6 +496,7 @@ Public Class frmDoc
         ' A vertical gradient from white at the top to blue-grey at the bottom.
         Dim b As New System.Drawing.Drawing2D.LinearGradientBrush(r, Color.White, Color.FromArgb(255, 196, 203, 219), Drawing2D.LinearGradientMode.Vertical)
         g.FillRectangle(b, r)
+        b.Dispose()
     End Sub
     Private Sub lblIntel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles lblIntel.Paint
         panelIntel.Height = lblIntel.Height + 3

@@ -62,6 +62,7 @@ Partial Public Class frmMain
         Dim mybrush As LinearGradientBrush = New LinearGradientBrush(rect, Color.White, Color.FromArgb(255, 196, 203, 219), LinearGradientMode.Vertical)
 
         g.FillRectangle(mybrush, rect)
+        mybrush.Dispose()
     End Sub
     Private Sub Panel3_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel3.Paint
         On Error Resume Next
@@ -71,6 +72,7 @@ Partial Public Class frmMain
         ' top to white.
         Dim mybrush As LinearGradientBrush = New LinearGradientBrush(rect, Color.FromArgb(255, 196, 203, 219), Color.White, LinearGradientMode.Vertical)
         g.FillRectangle(mybrush, rect)
+        mybrush.Dispose()
     End Sub
     Private Sub Horizontal_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles _
     Panel1.Paint, pnl.Paint, Splitter1.Paint
@@ -82,6 +84,7 @@ Partial Public Class frmMain
         Dim mybrush As LinearGradientBrush = New LinearGradientBrush(rect, Color.White, Color.FromArgb(255, 196, 203, 219), LinearGradientMode.Horizontal)
 
         g.FillRectangle(mybrush, rect)
+        mybrush.Dispose()
     End Sub
 
     Private Sub panelQF_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles panelQF.VisibleChanged
@@ -145,7 +148,7 @@ Partial Public Class frmMain
             Dim rect As Rectangle = New Rectangle(0, 0, MdiPane.Width, MdiPane.Height)
             Dim mybrush As LinearGradientBrush = New LinearGradientBrush(rect, Color.White, Color.FromArgb(255, 196, 203, 219), LinearGradientMode.Vertical)
             e.Graphics.FillRectangle(mybrush, rect)
-            e.Graphics.Dispose()
+            mybrush.Dispose()
         End Sub
 
         Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -165,6 +168,7 @@ Partial Public Class frmMain
                 Dim rect As Rectangle = New Rectangle(0, 0, MdiPane.Width, MdiPane.Height)
                 Dim mybrush As LinearGradientBrush = New LinearGradientBrush(rect, Color.White, Color.FromArgb(255, 196, 203, 219), LinearGradientMode.Vertical)
                 g.FillRectangle(mybrush, rect)
+                mybrush.Dispose()
                 g.Dispose()
             End If
             frm = Nothing

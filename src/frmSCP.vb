@@ -120,6 +120,7 @@ Public Class frmSCP
         Dim b As System.Drawing.Drawing2D.LinearGradientBrush = New System.Drawing.Drawing2D.LinearGradientBrush(r, Color.White, Color.FromArgb(255, 196, 203, 219), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
 
         g.FillRectangle(b, r)
+        b.Dispose()
     End Sub
 
     Private Sub Panel1_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel1.SizeChanged
