@@ -39,11 +39,11 @@ Module Module1
             sra.WriteLine("---------------------------------------------")
             sra.Close()
         Catch ex As Exception
-            System.IO.File.SetAttributes(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\ETScript3\Errorlog.txt", IO.FileAttributes.ReadOnly)
+            System.IO.File.SetAttributes(Module1.AppDataPath & "\Errorlog.txt", IO.FileAttributes.ReadOnly)
             sra.Close()
             Exit Sub
         End Try
-        System.IO.File.SetAttributes(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\ETScript3\Errorlog.txt", IO.FileAttributes.ReadOnly)
+        System.IO.File.SetAttributes(Module1.AppDataPath & "\Errorlog.txt", IO.FileAttributes.ReadOnly)
     End Sub
     Public TreeViewSave As TreeViewDataAccess.TreeViewData
 
