@@ -66,9 +66,12 @@ Partial Public Class TreeViewDataAccess
         ' FileMode.Create truncates any existing file.
         Dim fs As New IO.FileStream(path, IO.FileMode.Create)
         Dim tw As New System.Xml.XmlTextWriter(fs, Nothing)
-        ser.Serialize(tw, New TreeViewData(treeView))
-        tw.Close()
-        fs.Close()
+        Try
+            ser.Serialize(tw, New TreeViewData(treeView))
+        Finally
+            tw.Close()
+            fs.Close()
+        End Try
         fs = Nothing
     End Sub
 
@@ -79,10 +82,13 @@ Partial Public Class TreeViewDataAccess
         Dim tr As New System.Xml.XmlTextReader(fs)
         ' A file containing a DOCTYPE fails to load.
         tr.DtdProcessing = System.Xml.DtdProcessing.Prohibit
-        Dim tvd As TreeViewData = CType(ser.Deserialize(tr), TreeViewData)
-        tvd.PopulateTree(treeView)
-        tr.Close()
-        fs.Close()
+        Try
+            Dim tvd As TreeViewData = CType(ser.Deserialize(tr), TreeViewData)
+            tvd.PopulateTree(treeView)
+        Finally
+            tr.Close()
+            fs.Close()
+        End Try
         fs = Nothing
     End Sub
 
