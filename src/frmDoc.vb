@@ -103,9 +103,10 @@ Public Class frmDoc
                 Dim first As Boolean
                 ' '' NORMAL AUTOCOMPLETE
                 For i = 0 To UBound(sKeyWords)
-                    ' Word becomes a Like pattern below. A '*' in it would match every keyword
-                    ' and a '[' makes the pattern invalid, so the whole pass is dropped.
-                    If InStr(1, Word, "*") > 0 Or InStr(1, Word, "[") > 0 Then Exit Sub
+                    ' Word becomes a Like pattern below. A '*', '?' or '#' in it would match
+                    ' keywords it does not start, and a '[' makes the pattern invalid, so the
+                    ' whole pass is dropped.
+                    If InStr(1, Word, "*") > 0 Or InStr(1, Word, "[") > 0 Or InStr(1, Word, "?") > 0 Or InStr(1, Word, "#") > 0 Then Exit Sub
                     ' This is a prefix match. For example, "wm_an" matches "wm_announce" and
                     ' "wm_announce_icon".
                     If sKeyWords(i) Like Word & "*" Then

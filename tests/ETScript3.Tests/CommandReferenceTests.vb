@@ -56,6 +56,9 @@ Public Class CommandReferenceTests
                  Assert.False(doc.list.Visible)
                  Assert.False(doc.panelIntel.Visible)
                  Assert.Equal("setst", doc.RTB.Text)
+                 Keyboard("key", "Return")
+                 Keyboard("type", "wa?")
+                 Assert.Empty(doc.list.Items)
              End Sub)
     End Sub
 
