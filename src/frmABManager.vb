@@ -1,6 +1,6 @@
 Public Class frmABManager
     Dim sMap As String
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmABManager_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sMapDir As String
         ' This throws if the AutoBackups folder does not exist.
         Dim sDirArr() As String = IO.Directory.GetDirectories(AppDataPath & "\AutoBackups\")

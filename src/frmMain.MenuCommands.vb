@@ -610,46 +610,46 @@ RESELECT_PATH:
 
     End Sub
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As System.EventArgs) Handles CascadeToolStripButton.Click
+    Private Sub CascadeToolStripButton_Click(sender As Object, e As System.EventArgs) Handles CascadeToolStripButton.Click
         CascadeToolStripMenuItem.PerformClick()
     End Sub
 
-    Private Sub ToolStripButton2_Click(sender As Object, e As System.EventArgs) Handles StackToolStripButton.Click
+    Private Sub StackToolStripButton_Click(sender As Object, e As System.EventArgs) Handles StackToolStripButton.Click
         StackToolStripMenuItem.PerformClick()
 
     End Sub
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As System.EventArgs) Handles SideToolStripButton.Click
+    Private Sub SideToolStripButton_Click(sender As Object, e As System.EventArgs) Handles SideToolStripButton.Click
         SideBySideToolStripMenuItem.PerformClick()
 
     End Sub
 
-    Private Sub ToolStripButton4_Click(sender As Object, e As System.EventArgs) Handles SquareToolStripButton.Click
+    Private Sub SquareToolStripButton_Click(sender As Object, e As System.EventArgs) Handles SquareToolStripButton.Click
         SquaredToolStripMenuItem.PerformClick()
 
     End Sub
 
-    Private Sub ToolStripButton5_Click(sender As Object, e As System.EventArgs) Handles FindReplaceToolStripButton.Click
+    Private Sub FindReplaceToolStripButton_Click(sender As Object, e As System.EventArgs) Handles FindReplaceToolStripButton.Click
         FindReplaceToolStripMenuItem.PerformClick()
 
     End Sub
 
-    Private Sub ToolStripButton6_Click(sender As Object, e As System.EventArgs) Handles GoToToolStripButton.Click
+    Private Sub GoToToolStripButton_Click(sender As Object, e As System.EventArgs) Handles GoToToolStripButton.Click
         GoToToolStripMenuItem.PerformClick()
 
     End Sub
 
-    Private Sub ToolStripButton7_Click(sender As Object, e As System.EventArgs) Handles BracketCountToolStripButton.Click
+    Private Sub BracketCountToolStripButton_Click(sender As Object, e As System.EventArgs) Handles BracketCountToolStripButton.Click
         BracketCountToolStripMenuItem.PerformClick()
 
     End Sub
 
-    Private Sub ToolStripButton8_Click(sender As Object, e As System.EventArgs) Handles CommentToolStripButton.Click
+    Private Sub CommentToolStripButton_Click(sender As Object, e As System.EventArgs) Handles CommentToolStripButton.Click
         CommentSelectionToolStripMenuItem.PerformClick()
 
     End Sub
 
-    Private Sub ToolStripButton9_Click(sender As Object, e As System.EventArgs) Handles UnCommentToolStripButton.Click
+    Private Sub UnCommentToolStripButton_Click(sender As Object, e As System.EventArgs) Handles UnCommentToolStripButton.Click
         UncommentSelectionToolStripMenuItem.PerformClick()
 
     End Sub
@@ -786,7 +786,7 @@ RESELECT_PATH:
         Next
     End Sub
 
-    Private Sub tvSC_AfterSelect(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles tv1.AfterSelect
+    Private Sub tv1_AfterSelect(sender As Object, e As System.Windows.Forms.TreeViewEventArgs) Handles tv1.AfterSelect
         ' This is the displayed text, with spaces where the XML element names had dots.
         Dim s As String = tv1.SelectedNode.Text
         GetDescription(s)

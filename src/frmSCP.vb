@@ -79,7 +79,7 @@ Public Class frmSCP
             End If
         Next
     End Sub
-    Private Sub tvSC_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles tv1.AfterSelect
+    Private Sub tv1_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles tv1.AfterSelect
         Dim cmd As String = tv1.SelectedNode.Text
         GetDescription(cmd)
     End Sub
