@@ -756,11 +756,11 @@ RESELECT_PATH:
         End Using
     End Sub
 
-    Private Sub LoadTreeViewFromXmlFile(ByVal file_name As String, ByVal trv As TreeView)
+    Private Sub LoadTreeViewFromXmlFile(ByVal xml_text As String, ByVal trv As TreeView)
         Dim xml_doc As New XmlDocument
         ' LoadXml parses its argument as XML text, not as a path, so the caller passes the
         ' resource content itself.
-        xml_doc.LoadXml(file_name)
+        xml_doc.LoadXml(xml_text)
 
         trv.Nodes.Clear()
         AddTreeViewChildNodes(trv.Nodes, xml_doc.DocumentElement)

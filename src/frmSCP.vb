@@ -56,9 +56,9 @@ Public Class frmSCP
     End Sub
 
 
-    Private Sub LoadTreeViewFromXmlFile(ByVal file_name As String, ByVal trv As TreeView)
+    Private Sub LoadTreeViewFromXmlFile(ByVal xml_text As String, ByVal trv As TreeView)
         Dim doc As New System.Xml.XmlDocument()
-        doc.LoadXml(file_name)
+        doc.LoadXml(xml_text)
         trv.Nodes.Clear()
         AddTreeViewChildNodes(trv.Nodes, doc.DocumentElement)
         doc = Nothing
@@ -93,13 +93,13 @@ Public Class frmSCP
         Dim Doc As New System.Xml.XmlDocument()
         Doc.LoadXml(My.Resources.IntelXML)
 
-        Dim xmlnAssemblies As System.Xml.XmlNode, xmlnAssembly As System.Xml.XmlNode
-        For Each xmlnAssemblies In Doc.DocumentElement.ChildNodes 'For each assembly
+        Dim xmlnGroup As System.Xml.XmlNode, xmlnCommand As System.Xml.XmlNode
+        For Each xmlnGroup In Doc.DocumentElement.ChildNodes 'For each group
 
-            For Each xmlnAssembly In xmlnAssemblies.ChildNodes 'For each command
-                If xmlnAssembly.Name = cmd.Replace(" ", ".") Then
-                    lblUsage.Text = xmlnAssembly.ChildNodes.Item(0).InnerText
-                    lblDescr.Text = xmlnAssembly.ChildNodes.Item(1).InnerText
+            For Each xmlnCommand In xmlnGroup.ChildNodes 'For each command
+                If xmlnCommand.Name = cmd.Replace(" ", ".") Then
+                    lblUsage.Text = xmlnCommand.ChildNodes.Item(0).InnerText
+                    lblDescr.Text = xmlnCommand.ChildNodes.Item(1).InnerText
 
                     tt.SetToolTip(lblUsage, lblUsage.Text)
                     tt.SetToolTip(lblDescr, lblDescr.Text)
