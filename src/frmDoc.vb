@@ -81,21 +81,21 @@ Public Class frmDoc
                 ' single pass and is then cleared.
                 If Cancel = True Then Cancel = False : Exit Sub
                 If blnBackSpace = True Then blnBackSpace = False : Exit Sub
-                Dim screnPos As Integer
+                Dim separatorPos As Integer
                 If RTB.SelectionStart = 0 Then
-                    screnPos = 0
+                    separatorPos = 0
                 Else
-                    screnPos = InStrRev(RTB.Text, vbNewLine, RTB.SelectionStart)
-                    If InStrRev(RTB.Text, Chr(9), RTB.SelectionStart) > screnPos Then screnPos = InStrRev(RTB.Text, Chr(9), RTB.SelectionStart)
-                    If InStrRev(RTB.Text, " ", RTB.SelectionStart) > screnPos Then screnPos = InStrRev(RTB.Text, " ", RTB.SelectionStart)
+                    separatorPos = InStrRev(RTB.Text, vbNewLine, RTB.SelectionStart)
+                    If InStrRev(RTB.Text, Chr(9), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(9), RTB.SelectionStart)
+                    If InStrRev(RTB.Text, " ", RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, " ", RTB.SelectionStart)
                     ' Chr(10) is checked as well as vbNewLine so that a bare line feed also ends a
                     ' word.
-                    If InStrRev(RTB.Text, Chr(10), RTB.SelectionStart) > screnPos Then screnPos = InStrRev(RTB.Text, Chr(10), RTB.SelectionStart)
+                    If InStrRev(RTB.Text, Chr(10), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(10), RTB.SelectionStart)
                 End If
-                ' screnPos is the 1-based position of the last separator at or before the caret,
-                ' or 0 if there is none. For "wait 10" with the caret at 7, the space is at 5 and
-                ' Word is "10".
-                Dim Word As String = Mid(RTB.Text, screnPos + 1, RTB.SelectionStart - screnPos)
+                ' separatorPos is the 1-based position of the last separator at or before the
+                ' caret, or 0 if there is none. For "wait 10" with the caret at 7, the space is at
+                ' 5 and Word is "10".
+                Dim Word As String = Mid(RTB.Text, separatorPos + 1, RTB.SelectionStart - separatorPos)
                 If Word = "" Then list.Visible = False : Exit Sub
                 list.Items.Clear()
                 Dim i As Integer = 0
@@ -202,26 +202,26 @@ Public Class frmDoc
     End Sub
     Public Function GetWord(ByVal x As Integer, ByVal y As Integer)
         With RTB.RTF
-            Dim screnPos As Integer
+            Dim separatorPos As Integer
             Dim charPos As Integer = .GetCharIndexFromPosition(New System.Drawing.Point(x, y))
             If charPos = 0 Then
-                screnPos = 0
+                separatorPos = 0
             Else
-                screnPos = InStrRev(RTB.Text, vbNewLine, charPos)
-                If InStrRev(RTB.Text, Chr(9), charPos) > screnPos Then screnPos = InStrRev(RTB.Text, Chr(9), charPos)
-                If InStrRev(RTB.Text, " ", charPos) > screnPos Then screnPos = InStrRev(RTB.Text, " ", charPos)
-                If InStrRev(RTB.Text, Chr(10), charPos) > screnPos Then screnPos = InStrRev(RTB.Text, Chr(10), charPos)
+                separatorPos = InStrRev(RTB.Text, vbNewLine, charPos)
+                If InStrRev(RTB.Text, Chr(9), charPos) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(9), charPos)
+                If InStrRev(RTB.Text, " ", charPos) > separatorPos Then separatorPos = InStrRev(RTB.Text, " ", charPos)
+                If InStrRev(RTB.Text, Chr(10), charPos) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(10), charPos)
             End If
-            Dim rtos As Integer = InStr(screnPos + 1, RTB.Text, " ")
+            Dim nextSeparatorPos As Integer = InStr(separatorPos + 1, RTB.Text, " ")
             ' A tab or line break also ends the word, when it comes first or no space follows.
-            If (InStr(screnPos + 1, RTB.Text, Chr(9)) < rtos Or rtos = 0) And InStr(screnPos + 1, RTB.Text, Chr(9)) > 0 Then rtos = InStr(screnPos + 1, RTB.Text, Chr(9))
-            If (InStr(screnPos + 1, RTB.Text, Chr(10)) < rtos Or rtos = 0) And InStr(screnPos + 1, RTB.Text, Chr(10)) > 0 Then rtos = InStr(screnPos + 1, RTB.Text, Chr(10))
-            If (InStr(screnPos + 1, RTB.Text, vbNewLine) < rtos Or rtos = 0) And InStr(screnPos + 1, RTB.Text, vbNewLine) > 0 Then rtos = InStr(screnPos + 1, RTB.Text, vbNewLine)
+            If (InStr(separatorPos + 1, RTB.Text, Chr(9)) < nextSeparatorPos Or nextSeparatorPos = 0) And InStr(separatorPos + 1, RTB.Text, Chr(9)) > 0 Then nextSeparatorPos = InStr(separatorPos + 1, RTB.Text, Chr(9))
+            If (InStr(separatorPos + 1, RTB.Text, Chr(10)) < nextSeparatorPos Or nextSeparatorPos = 0) And InStr(separatorPos + 1, RTB.Text, Chr(10)) > 0 Then nextSeparatorPos = InStr(separatorPos + 1, RTB.Text, Chr(10))
+            If (InStr(separatorPos + 1, RTB.Text, vbNewLine) < nextSeparatorPos Or nextSeparatorPos = 0) And InStr(separatorPos + 1, RTB.Text, vbNewLine) > 0 Then nextSeparatorPos = InStr(separatorPos + 1, RTB.Text, vbNewLine)
             ' Nothing is returned when no separator follows the word.
-            If rtos = 0 Then Return Nothing
-            ' For "wait 10" with a click inside "wait", screnPos is 0 and rtos is 5, so Mid(1, 4)
-            ' returns "wait".
-            Return Mid(RTB.Text, screnPos + 1, rtos - screnPos - 1)
+            If nextSeparatorPos = 0 Then Return Nothing
+            ' For "wait 10" with a click inside "wait", separatorPos is 0 and nextSeparatorPos
+            ' is 5, so Mid(1, 4) returns "wait".
+            Return Mid(RTB.Text, separatorPos + 1, nextSeparatorPos - separatorPos - 1)
         End With
     End Function
 
@@ -362,16 +362,16 @@ Public Class frmDoc
 
 
     Public Sub AC_SetWord(ByVal word As String)
-        Dim screnPos As Integer
+        Dim separatorPos As Integer
         If RTB.SelectionStart = 0 Then
-            screnPos = 0
+            separatorPos = 0
         Else
-            screnPos = InStrRev(RTB.Text, vbNewLine, RTB.SelectionStart)
-            If InStrRev(RTB.Text, Chr(9), RTB.SelectionStart) > screnPos Then screnPos = InStrRev(RTB.Text, Chr(9), RTB.SelectionStart)
-            If InStrRev(RTB.Text, " ", RTB.SelectionStart) > screnPos Then screnPos = InStrRev(RTB.Text, " ", RTB.SelectionStart)
-            If InStrRev(RTB.Text, Chr(10), RTB.SelectionStart) > screnPos Then screnPos = InStrRev(RTB.Text, Chr(10), RTB.SelectionStart)
+            separatorPos = InStrRev(RTB.Text, vbNewLine, RTB.SelectionStart)
+            If InStrRev(RTB.Text, Chr(9), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(9), RTB.SelectionStart)
+            If InStrRev(RTB.Text, " ", RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, " ", RTB.SelectionStart)
+            If InStrRev(RTB.Text, Chr(10), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(10), RTB.SelectionStart)
         End If
-        Dim tmpWord As String = Mid(RTB.Text, screnPos + 1, RTB.SelectionStart - screnPos)
+        Dim tmpWord As String = Mid(RTB.Text, separatorPos + 1, RTB.SelectionStart - separatorPos)
         ' This selects the partial word before the caret so it gets replaced whole. For example,
         ' "wm_an" with the caret at 100 selects 95 to 100.
         RTB.SelectionStart -= tmpWord.Length
@@ -407,16 +407,16 @@ Public Class frmDoc
         tmp.Dispose()
     End Sub
     Public Sub EnterPressed()
-        Dim screnPos As Integer
+        Dim separatorPos As Integer
         If RTB.SelectionStart = 0 Then
-            screnPos = 0
+            separatorPos = 0
         Else
-            screnPos = InStrRev(RTB.Text, vbNewLine, RTB.SelectionStart)
-            If InStrRev(RTB.Text, Chr(9), RTB.SelectionStart) > screnPos Then screnPos = InStrRev(RTB.Text, Chr(9), RTB.SelectionStart)
-            If InStrRev(RTB.Text, " ", RTB.SelectionStart) > screnPos Then screnPos = InStrRev(RTB.Text, " ", RTB.SelectionStart)
-            If InStrRev(RTB.Text, Chr(10), RTB.SelectionStart) > screnPos Then screnPos = InStrRev(RTB.Text, Chr(10), RTB.SelectionStart)
+            separatorPos = InStrRev(RTB.Text, vbNewLine, RTB.SelectionStart)
+            If InStrRev(RTB.Text, Chr(9), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(9), RTB.SelectionStart)
+            If InStrRev(RTB.Text, " ", RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, " ", RTB.SelectionStart)
+            If InStrRev(RTB.Text, Chr(10), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(10), RTB.SelectionStart)
         End If
-        Dim tmpWord As String = Mid(RTB.Text, screnPos + 1, RTB.SelectionStart - screnPos)
+        Dim tmpWord As String = Mid(RTB.Text, separatorPos + 1, RTB.SelectionStart - separatorPos)
         ' Only the untyped rest of the chosen item is inserted. For example, after typing "setst"
         ' and choosing "setstate", "ate" is inserted.
         RTB.SelectedText = Mid(list.Text, tmpWord.Length + 1, list.Text.Length - tmpWord.Length)
