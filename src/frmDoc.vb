@@ -86,11 +86,11 @@ Public Class frmDoc
                     separatorPos = 0
                 Else
                     separatorPos = InStrRev(RTB.Text, vbNewLine, RTB.SelectionStart)
-                    If InStrRev(RTB.Text, Chr(9), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(9), RTB.SelectionStart)
+                    If InStrRev(RTB.Text, vbTab, RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, vbTab, RTB.SelectionStart)
                     If InStrRev(RTB.Text, " ", RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, " ", RTB.SelectionStart)
-                    ' Chr(10) is checked as well as vbNewLine so that a bare line feed also ends a
+                    ' vbLf is checked as well as vbNewLine so that a bare line feed also ends a
                     ' word.
-                    If InStrRev(RTB.Text, Chr(10), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(10), RTB.SelectionStart)
+                    If InStrRev(RTB.Text, vbLf, RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, vbLf, RTB.SelectionStart)
                 End If
                 ' separatorPos is the 1-based position of the last separator at or before the
                 ' caret, or 0 if there is none. For "wait 10" with the caret at 7, the space is at
@@ -184,7 +184,7 @@ Public Class frmDoc
     Private Sub RTB_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RTB.MouseUp
         If (e.Button = Windows.Forms.MouseButtons.Right) Then
             Dim word As String = GetWord(e.X, e.Y)
-            If Not word Is Nothing AndAlso (Not word.Trim = "" And (InStr(word, " ") = 0 Or InStr(word, Chr(9)) = 0 Or InStr(word, vbNewLine) = 0)) Then
+            If Not word Is Nothing AndAlso (Not word.Trim = "" And (InStr(word, " ") = 0 Or InStr(word, vbTab) = 0 Or InStr(word, vbNewLine) = 0)) Then
                 ShowIntelToolStripMenuItem.Visible = True
                 sep.Visible = True
                 ShowIntelToolStripMenuItem.Text = "Show Intel on '" & word & "'"
@@ -208,14 +208,14 @@ Public Class frmDoc
                 separatorPos = 0
             Else
                 separatorPos = InStrRev(RTB.Text, vbNewLine, charPos)
-                If InStrRev(RTB.Text, Chr(9), charPos) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(9), charPos)
+                If InStrRev(RTB.Text, vbTab, charPos) > separatorPos Then separatorPos = InStrRev(RTB.Text, vbTab, charPos)
                 If InStrRev(RTB.Text, " ", charPos) > separatorPos Then separatorPos = InStrRev(RTB.Text, " ", charPos)
-                If InStrRev(RTB.Text, Chr(10), charPos) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(10), charPos)
+                If InStrRev(RTB.Text, vbLf, charPos) > separatorPos Then separatorPos = InStrRev(RTB.Text, vbLf, charPos)
             End If
             Dim nextSeparatorPos As Integer = InStr(separatorPos + 1, RTB.Text, " ")
             ' A tab or line break also ends the word, when it comes first or no space follows.
-            If (InStr(separatorPos + 1, RTB.Text, Chr(9)) < nextSeparatorPos Or nextSeparatorPos = 0) And InStr(separatorPos + 1, RTB.Text, Chr(9)) > 0 Then nextSeparatorPos = InStr(separatorPos + 1, RTB.Text, Chr(9))
-            If (InStr(separatorPos + 1, RTB.Text, Chr(10)) < nextSeparatorPos Or nextSeparatorPos = 0) And InStr(separatorPos + 1, RTB.Text, Chr(10)) > 0 Then nextSeparatorPos = InStr(separatorPos + 1, RTB.Text, Chr(10))
+            If (InStr(separatorPos + 1, RTB.Text, vbTab) < nextSeparatorPos Or nextSeparatorPos = 0) And InStr(separatorPos + 1, RTB.Text, vbTab) > 0 Then nextSeparatorPos = InStr(separatorPos + 1, RTB.Text, vbTab)
+            If (InStr(separatorPos + 1, RTB.Text, vbLf) < nextSeparatorPos Or nextSeparatorPos = 0) And InStr(separatorPos + 1, RTB.Text, vbLf) > 0 Then nextSeparatorPos = InStr(separatorPos + 1, RTB.Text, vbLf)
             If (InStr(separatorPos + 1, RTB.Text, vbNewLine) < nextSeparatorPos Or nextSeparatorPos = 0) And InStr(separatorPos + 1, RTB.Text, vbNewLine) > 0 Then nextSeparatorPos = InStr(separatorPos + 1, RTB.Text, vbNewLine)
             ' Nothing is returned when no separator follows the word.
             If nextSeparatorPos = 0 Then Return Nothing
@@ -302,7 +302,7 @@ Public Class frmDoc
         End If
         ' Tab is handled in KeyDown through MultiTab and BackTab; letting the character through
         ' here would insert a second tab.
-        If e.KeyChar = Chr(9) Then e.Handled = True
+        If e.KeyChar = vbTab Then e.Handled = True
     End Sub
     Private Sub RTB_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RTB.KeyDown
         ' This marks the deletion so the TextChanged it raises does not reopen the list.
@@ -367,9 +367,9 @@ Public Class frmDoc
             separatorPos = 0
         Else
             separatorPos = InStrRev(RTB.Text, vbNewLine, RTB.SelectionStart)
-            If InStrRev(RTB.Text, Chr(9), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(9), RTB.SelectionStart)
+            If InStrRev(RTB.Text, vbTab, RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, vbTab, RTB.SelectionStart)
             If InStrRev(RTB.Text, " ", RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, " ", RTB.SelectionStart)
-            If InStrRev(RTB.Text, Chr(10), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(10), RTB.SelectionStart)
+            If InStrRev(RTB.Text, vbLf, RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, vbLf, RTB.SelectionStart)
         End If
         Dim tmpWord As String = Mid(RTB.Text, separatorPos + 1, RTB.SelectionStart - separatorPos)
         ' This selects the partial word before the caret so it gets replaced whole. For example,
@@ -412,9 +412,9 @@ Public Class frmDoc
             separatorPos = 0
         Else
             separatorPos = InStrRev(RTB.Text, vbNewLine, RTB.SelectionStart)
-            If InStrRev(RTB.Text, Chr(9), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(9), RTB.SelectionStart)
+            If InStrRev(RTB.Text, vbTab, RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, vbTab, RTB.SelectionStart)
             If InStrRev(RTB.Text, " ", RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, " ", RTB.SelectionStart)
-            If InStrRev(RTB.Text, Chr(10), RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, Chr(10), RTB.SelectionStart)
+            If InStrRev(RTB.Text, vbLf, RTB.SelectionStart) > separatorPos Then separatorPos = InStrRev(RTB.Text, vbLf, RTB.SelectionStart)
         End If
         Dim tmpWord As String = Mid(RTB.Text, separatorPos + 1, RTB.SelectionStart - separatorPos)
         ' Only the untyped rest of the chosen item is inserted. For example, after typing "setst"
