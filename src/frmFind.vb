@@ -184,19 +184,17 @@ Public Class frmFind
     Private Sub btnFind1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind1.Click
         Dim start As Long
         Dim ende As Long
-        Dim findBuf As Integer = 0
+        Dim findOptions As Integer = 0
         Dim curDoc As frmDoc
 
-        ' Flag values match RichTextBoxFinds: MatchCase = 4, WholeWord = 2, Reverse = 16. Example:
-        ' match case plus search up gives 20.
         If (chkMatchCase.Checked = True) Then
-            findBuf += 4
+            findOptions += RichTextBoxFinds.MatchCase
         End If
         If (chkWholeWord.Checked = True) Then
-            findBuf += 2
+            findOptions += RichTextBoxFinds.WholeWord
         End If
         If (chkUp.Checked = True) Then
-            findBuf += 16
+            findOptions += RichTextBoxFinds.Reverse
         End If
 
         curDoc = GetDoc()
@@ -215,7 +213,7 @@ Public Class frmFind
 
         ' Find returns -1 when the range holds no match; on success it selects the match, so the
         ' next search starts after it.
-        If (curDoc.RTB.Find(cmbFind1.Text, start, ende, findBuf) = -1) Then
+        If (curDoc.RTB.Find(cmbFind1.Text, start, ende, findOptions) = -1) Then
             MessageBox.Show("No more occurences of '" & cmbFind1.Text & "' have been found.", "Not found", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
@@ -226,17 +224,17 @@ Public Class frmFind
     Private Sub btnFind2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFind2.Click
         Dim start As Long
         Dim ende As Long
-        Dim findBuf As Integer = 0
+        Dim findOptions As Integer = 0
         Dim curDoc As frmDoc
 
         If (chkMatchCase.Checked = True) Then
-            findBuf += 4
+            findOptions += RichTextBoxFinds.MatchCase
         End If
         If (chkWholeWord.Checked = True) Then
-            findBuf += 2
+            findOptions += RichTextBoxFinds.WholeWord
         End If
         If (chkUp.Checked = True) Then
-            findBuf += 16
+            findOptions += RichTextBoxFinds.Reverse
         End If
 
         curDoc = GetDoc()
@@ -250,7 +248,7 @@ Public Class frmFind
             ende = curDoc.RTB.Text.Length
         End If
 
-        If (curDoc.RTB.Find(cmbFind2.Text, start, ende, findBuf) = -1) Then
+        If (curDoc.RTB.Find(cmbFind2.Text, start, ende, findOptions) = -1) Then
             MessageBox.Show("No more occurences of '" & cmbFind2.Text & "' have been found.", "Not found", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
@@ -296,38 +294,38 @@ Public Class frmFind
         LoadHistory()
     End Sub
     Private Sub btnReplaceAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReplaceAll.Click
-        Dim findBuf As Integer = 0
+        Dim findOptions As Integer = 0
         Dim curDoc As frmDoc
         Dim count As Long
-        Dim bookBuf As evnora_CodeBox
+        Dim codeBox As evnora_CodeBox
 
         curDoc = GetDoc()
         If (curDoc Is Nothing) Then Exit Sub
 
         count = 0
-        bookBuf = curDoc.RTB
+        codeBox = curDoc.RTB
         ' Start at the top so every match in the document is counted.
-        bookBuf.SelectionStart = 0
+        codeBox.SelectionStart = 0
 
         ' The reverse flag is left out, so Replace All always runs forward from the top.
         If (chkMatchCase.Checked = True) Then
-            findBuf += 4
+            findOptions += RichTextBoxFinds.MatchCase
         End If
         If (chkWholeWord.Checked = True) Then
-            findBuf += 2
+            findOptions += RichTextBoxFinds.WholeWord
         End If
 
         Me.Cursor = Cursors.WaitCursor
         ' The editor stays hidden during the loop so it does not repaint after each replacement.
-        bookBuf.Visible = False
+        codeBox.Visible = False
         ' Each Find selects the next match. Assigning SelectedText replaces it and leaves the
         ' caret after the inserted text, where the next Find begins.
-        While bookBuf.Find(cmbFind2.Text, bookBuf.SelectionStart, bookBuf.Text.Length, findBuf) <> -1
+        While codeBox.Find(cmbFind2.Text, codeBox.SelectionStart, codeBox.Text.Length, findOptions) <> -1
             Application.DoEvents()
-            bookBuf.SelectedText = cmbReplace.Text
+            codeBox.SelectedText = cmbReplace.Text
             count += 1
         End While
-        bookBuf.Visible = True
+        codeBox.Visible = True
         Me.Cursor = Cursors.Default
         MessageBox.Show(count & " replacements made succesfully.", "Result", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
