@@ -1268,7 +1268,7 @@ Keep_Searching:
 
         ' EM_LINEFROMCHAR with wParam -1 returns the line of the caret, or of the selection
         ' start when text is selected. The result is the first character index of that line.
-        LineNumber = SendMessage(CInt(RTF.Handle.ToInt32), EM_LINEFROMCHAR, -1, CInt(0))
+        LineNumber = SendMessage(RTF.Handle.ToInt32, EM_LINEFROMCHAR, -1, 0)
         Return RTF.GetFirstCharIndexFromLine(LineNumber)
     End Function
 
@@ -1299,7 +1299,7 @@ Keep_Searching:
                 ' The line start is asked for again on every pass. Each inserted "//" shifts
                 ' all later line starts by 2, so starts taken before the loop would be wrong
                 ' from the second line on.
-                c = SendMessage(CInt(.Handle.ToInt32), EM_LINEINDEX, CInt(i), CInt(0))
+                c = SendMessage(.Handle.ToInt32, EM_LINEINDEX, CInt(i), 0)
                 .SelectionStart = c
                 .SelectionLength = 0
                 .SelectedText = "//"
@@ -1353,7 +1353,7 @@ Keep_Searching:
             For i = sline To eline
                 ' The line start is asked for again on every pass, because each removal shifts
                 ' later lines back by 2.
-                charIndex = SendMessage(CInt(.Handle.ToInt32), EM_LINEINDEX, CInt(i), CInt(0))
+                charIndex = SendMessage(.Handle.ToInt32, EM_LINEINDEX, CInt(i), 0)
                 .SelectionStart = charIndex
                 'Get the first non-empty character of the current line of text
 
@@ -1412,7 +1412,7 @@ Keep_Searching:
 
                 'Add a tab to the beginning of each line
                 For i = sline To eline
-                    charIndex = SendMessage(CInt(.Handle.ToInt32), EM_LINEINDEX, CInt(i), CInt(0))
+                    charIndex = SendMessage(.Handle.ToInt32, EM_LINEINDEX, CInt(i), 0)
                     .SelectionStart = charIndex
                     .SelectionLength = 0
                     .SelectedText = vbTab
@@ -1467,7 +1467,7 @@ Keep_Searching:
                 'Loop through each line of the selection, check if it starts with a tab
                 'remove it if it does
                 For i = sline To eline
-                    charIndex = SendMessage(CInt(.Handle.ToInt32), EM_LINEINDEX, CInt(i), CInt(0))
+                    charIndex = SendMessage(.Handle.ToInt32, EM_LINEINDEX, CInt(i), 0)
                     .SelectionStart = charIndex
 
                     'Check to see if it starts with a tab
@@ -1478,7 +1478,7 @@ Keep_Searching:
                     End If
                 Next
             Else
-                charIndex = SendMessage(CInt(.Handle.ToInt32), EM_LINEINDEX, CInt(.GetLineFromCharIndex(c)), CInt(0))
+                charIndex = SendMessage(.Handle.ToInt32, EM_LINEINDEX, .GetLineFromCharIndex(c), 0)
                 .SelectionStart = charIndex
                 'Check to see if it starts with a tab
                 If (Mid(.Text, charIndex + 1, 1) = vbTab) Then

@@ -42,7 +42,7 @@ Public Class frmABManager
             LVItem = New ListViewItem()
             LVItem.Text = fInfo.Name
             ' The size is shown in kB rounded to two places, e.g. 1536 bytes shows "1.5 kB".
-            LVItem.SubItems.Add(Math.Round(CDbl(fInfo.Length.ToString) / 1024, 2) & " kB")
+            LVItem.SubItems.Add(Math.Round(fInfo.Length / 1024, 2) & " kB")
             LVItem.SubItems.Add(fInfo.CreationTime)
             LV.Items.Add(LVItem)
         Next sFile
@@ -71,7 +71,7 @@ Public Class frmABManager
             fInfo = New IO.FileInfo(sFile)
             LVItem = New ListViewItem()
             LVItem.Text = fInfo.Name
-            LVItem.SubItems.Add(Math.Round(CDbl(fInfo.Length.ToString) / 1024, 2) & " kB")
+            LVItem.SubItems.Add(Math.Round(fInfo.Length / 1024, 2) & " kB")
             LVItem.SubItems.Add(fInfo.CreationTime)
             LV.Items.Add(LVItem)
         Next sFile
@@ -127,12 +127,11 @@ Public Class frmABManager
     Private Sub btnDeleteAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteAll.Click
         If cmbMaps.Text <> "" Then
             If MessageBox.Show("Are you sure you want to delete all Auto-Backups of map '" & sMap & "'?", "Confirm", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.Yes Then
-                Dim i As Integer = 0
                 Dim j As Integer
                 Dim LVItem As ListViewItem
                 Dim sMapDir As String
                 Dim sDirArr() As String
-                For j = i To LV.Items.Count - 1
+                For j = 0 To LV.Items.Count - 1
                     LVItem = LV.Items(j)
                     IO.File.Delete(AppDataPath & "\AutoBackups\" & sMap & "\" & LVItem.Text)
                 Next j
@@ -183,11 +182,11 @@ Public Class frmABManager
             lv2 = CType(y, ListViewItem)
 
             If Me.SortColumn <> 0 Then
-                text1 = CStr(lv1.SubItems(Me.SortColumn).Text)
-                text2 = CStr(lv2.SubItems(Me.SortColumn).Text)
+                text1 = lv1.SubItems(Me.SortColumn).Text
+                text2 = lv2.SubItems(Me.SortColumn).Text
             Else
-                text1 = CStr(lv1.Text)
-                text2 = CStr(lv2.Text)
+                text1 = lv1.Text
+                text2 = lv2.Text
             End If
 
             ' Sizes and creation times are turned into text that sorts by value, so "9 kB" comes

@@ -66,7 +66,7 @@ Partial Public Class frmMain
                 "Example: 'C:\Program Files\Wolfenstein - Enemy Territory\etmain\maps'"
 RESELECT_PATH:
                 If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    If dlg.SelectedPath.ToString.Replace("/", "\").EndsWith("etmain\maps") = False Then
+                    If dlg.SelectedPath.Replace("/", "\").EndsWith("etmain\maps") = False Then
                         If MessageBox.Show("Selected path does not end with 'etmain\maps'. Are you sure it is correct?" & vbCrLf & vbCrLf &
                         dlg.SelectedPath, "ETScript 3", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                             ' Answering No returns to the folder dialog until the user accepts a

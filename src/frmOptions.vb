@@ -119,7 +119,7 @@ Public Class frmOptions
             txtFont.Font = .Font
             txtFont.ForeColor = .FontColor
             ' For example, this shows "Courier New , 10".
-            txtFont.Text = .Font.Name.ToString + " , " + .Font.SizeInPoints.ToString
+            txtFont.Text = .Font.Name + " , " + .Font.SizeInPoints.ToString
             ' A stored format that is not one of the presets is shown as Custom*, with the format
             ' itself in the text box.
             If cmbDateFormat.Items.Contains(.DateFormat) Then
@@ -336,7 +336,7 @@ Public Class frmOptions
             txtFont.ForeColor = fColor
             ' CInt rounds the point size, so 10.5 points shows as "10". LoadOptions shows the size
             ' without rounding.
-            txtFont.Text = fFont.Name.ToString + " , " + CInt(fFont.SizeInPoints).ToString
+            txtFont.Text = fFont.Name + " , " + CInt(fFont.SizeInPoints).ToString
             Changed = OptionsChanged()
         End If
     End Sub
@@ -347,7 +347,7 @@ Public Class frmOptions
         fColor = Color.Black
         txtFont.Font = fFont
         txtFont.ForeColor = fColor
-        txtFont.Text = fFont.Name.ToString + " , " + CInt(fFont.SizeInPoints).ToString
+        txtFont.Text = fFont.Name + " , " + CInt(fFont.SizeInPoints).ToString
         Changed = OptionsChanged()
     End Sub
 End Class
