@@ -73,7 +73,7 @@ Public Class evnora_CodeBox
     Dim m_TextEditor_ColorCode As Boolean = False
 
     'PUBLIC VARIABLES USED AS GLOBAL VALUES WITH OTHER APPLICATIONS
-    Dim g2 As Graphics
+    Dim SidebarGraphics As Graphics
     ''' <summary>
     ''' DrawLineNumber reads slots 1 to 5 as bookmarked line numbers; an empty string marks a
     ''' free slot.
@@ -228,7 +228,7 @@ Public Class evnora_CodeBox
 
     'SIDEBAR EVENTS
     Private Sub Panel_LineNumbers_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel_LineNumbers.Paint
-        g2 = e.Graphics
+        SidebarGraphics = e.Graphics
 
         If m_Sidebar_ShowLineNumbers = True Then
             DrawLineNumber(e.Graphics, modRTF_Net.FirstVisibleLine(RTF))
@@ -939,9 +939,9 @@ Public Class evnora_CodeBox
         g.Clear(m_Sidebar_BackGroundColor)
         Dim rect1 As New Rectangle(0, 0, Panel_LineNumbers.Width, Panel_LineNumbers.Height)
         Dim grad1 As New System.Drawing.Drawing2D.LinearGradientBrush(rect1, System.Drawing.Color.White, System.Drawing.Color.FromArgb(255, 196, 203, 219), System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
-        ' This fills through g2, which the Paint handler sets to the same Graphics as g. It
-        ' must be assigned before DrawLineNumber runs.
-        g2.FillRectangle(grad1, rect1)
+        ' This fills through SidebarGraphics, which the Paint handler sets to the same Graphics
+        ' as g. It must be assigned before DrawLineNumber runs.
+        SidebarGraphics.FillRectangle(grad1, rect1)
         grad1.Dispose()
 
         'LOOP THROUGH EACH VISIBLE LINE AND PRINT IT TO THE GRAPHICS AND LINE NUMBER PANEL
@@ -1149,7 +1149,6 @@ Public Class evnora_CodeBox
     Public Function GotoBlock(ByVal sbn As String) As Long
         'INITIALIZE VARIABLES AND FUNCTION RESULT
         Dim PreChar As String
-        Dim uniCode As Object
         Dim FuncIndex As Long = 0
         Dim foundLineText As String
 
@@ -1170,7 +1169,6 @@ Public Class evnora_CodeBox
 
                 'GET AND PRECEEDING CHARACTERS ASCII CODE ('String' at the start of text counts as after a NUL)
                 PreChar = If(FuncIndex = 1, vbNullChar, Mid$(.Text, CInt((FuncIndex - 1)), 1))
-                uniCode = Asc(PreChar)
                 ' FuncIndex is 1-based, so as a 0-based character index it points one
                 ' character past the match start. This stays on the same line while sbn is
                 ' longer than one character.
