@@ -1196,37 +1196,37 @@ Keep_Searching:
     ''' plain line break.
     ''' </summary>
     Public Sub AutoIndent()
-        Dim previousLine As String
+        Dim leadingTabs As String
         Dim currentLine As Integer = RTF.GetLineFromCharIndex(RTF.SelectionStart)
 
         'an autoindent is only needed if the current line is not the first line
         If (Not currentLine = 0) Then
             'This gets the text of the current line for proccesing
             Dim OldLine As String = RTF.Lines.GetValue(currentLine)
-            Dim TabCount As Integer = 1
-            Dim TabCount2 As Integer = 0
+            Dim CharPos As Integer = 1
+            Dim TabCount As Integer = 0
 
             'reset the string for holding tabs
-            previousLine = ""
+            leadingTabs = ""
 
             'loop through the leading tabs of the line, incriment the tabcount variable for each tab
             If (OldLine.StartsWith(vbTab)) Then
-                ' Mid is 1-based, so TabCount walks character positions from 1 while TabCount2
-                ' counts the tabs. Example: "\t\tfoo" gives TabCount2 = 2.
-                While (Mid(OldLine, TabCount, 1) = vbTab)
-                    TabCount2 += 1
+                ' Mid is 1-based, so CharPos walks character positions from 1 while TabCount
+                ' counts the tabs. Example: "\t\tfoo" gives TabCount = 2.
+                While (Mid(OldLine, CharPos, 1) = vbTab)
                     TabCount += 1
+                    CharPos += 1
                 End While
             Else
                 RTF.SelectedText = vbLf
                 Exit Sub
             End If
 
-            'First Pos Character
-            Dim FBrace As Integer = RTF.SelectionStart
+            'Cursor Index
+            Dim CursorIndex As Integer = RTF.SelectionStart
             'First Character Index
             Dim FrstIndex As Integer = RTF.GetFirstCharIndexFromLine(currentLine)
-            Dim cursorOffset As Integer = FBrace - FrstIndex
+            Dim cursorOffset As Integer = CursorIndex - FrstIndex
 
             If cursorOffset = 0 Then
                 RTF.SelectedText = vbLf
@@ -1249,11 +1249,11 @@ Keep_Searching:
             End If
 
             'this For Loop adds the tabs from the old line into a string used to hold tabs
-            For x As Integer = 1 To TabCount2
-                previousLine += vbTab
+            For x As Integer = 1 To TabCount
+                leadingTabs += vbTab
             Next
 
-            RTF.SelectedText = vbLf & previousLine
+            RTF.SelectedText = vbLf & leadingTabs
         Else
             'if the current line is the first one. Only add a new line to the text.
             RTF.SelectedText = vbLf
