@@ -1272,25 +1272,25 @@ Keep_Searching:
 
     Public Sub CommentBlock()
         'Define Function Variables
-        Dim start As Long
+        Dim selLength As Long
         Dim i As Long
         Dim sline As Long
         Dim eline As Long
         Dim c As Long
-        Dim lineIndex As Integer
+        Dim newLength As Integer
 
         With RTF
             'Get the starting position of the selected text
             c = .SelectionStart
 
             'Get the length of the selected text (Mono's SelectionLength counts each line break as two)
-            start = .SelectedText.Length
+            selLength = .SelectedText.Length
 
             'Find out what the starting line number is
             sline = .GetLineFromCharIndex(c)
 
             'Find out what the ending line number is (with no selection, the caret's line)
-            eline = .GetLineFromCharIndex(c + Math.Max(start - 1, 0))
+            eline = .GetLineFromCharIndex(c + Math.Max(selLength - 1, 0))
 
             'Add two slashes to the beginning of each line
             For i = sline To eline
@@ -1305,22 +1305,22 @@ Keep_Searching:
 
             .SelectionStart = .GetFirstCharIndexFromLine(CInt(sline))
             'Loop through the string until there is a line break
-            'the 'lineIndex' variable stores this information
+            'the 'newLength' variable stores this information
             If (eline = .GetLineFromCharIndex(.Text.Length)) Then
                 'End Of String!
-                lineIndex = (.Text.Length - .SelectionStart)
+                newLength = (.Text.Length - .SelectionStart)
             Else
                 ' This is the start of the next line minus 1, which ends the selection before
                 ' the line break. Example: after commenting two lines, "ab\ncd\nef" becomes
                 ' "//ab\n//cd\nef". The next line starts at 10, so the length is 10 - 1 - 0 =
                 ' 9 and the selection is "//ab\n//cd".
-                lineIndex = (.GetFirstCharIndexFromLine(CInt(eline + 1)) - 1 - .SelectionStart)
+                newLength = (.GetFirstCharIndexFromLine(CInt(eline + 1)) - 1 - .SelectionStart)
 
             End If
 
             'This code selects the text that was previously selected + 2 characters
-            'The 'lineIndex' variable determines how many characters the selection should contain
-            .SelectionLength = lineIndex
+            'The 'newLength' variable determines how many characters the selection should contain
+            .SelectionLength = newLength
         End With
     End Sub
 
@@ -1330,21 +1330,21 @@ Keep_Searching:
     ''' </summary>
     Public Sub UnCommentBlock()
         'Define Function Vaiables
-        Dim start As Long
+        Dim selLength As Long
         Dim i As Long
         Dim sline As Long
         Dim eline As Long
         Dim c As Long
         Dim count As Integer = 0
         Dim charIndex As Long
-        Dim lineIndex As Integer
+        Dim newLength As Integer
 
         'Get selection length and position
         With RTF
             c = .SelectionStart
-            start = .SelectedText.Length
+            selLength = .SelectedText.Length
             sline = .GetLineFromCharIndex(c)
-            eline = .GetLineFromCharIndex(c + Math.Max(start - 1, 0))
+            eline = .GetLineFromCharIndex(c + Math.Max(selLength - 1, 0))
 
             'Loop through each line of the selection, check if it has too slashes
             'remove them if it does
@@ -1373,35 +1373,35 @@ Keep_Searching:
             .SelectionStart = .GetFirstCharIndexFromLine(CInt(sline))
             'This will determine how many characters need to be selected by looking
             'for the first newline character after the last line of code being edited.
-            'Sets the 'lineIndex' variable. Will not go further than the bottom of
+            'Sets the 'newLength' variable. Will not go further than the bottom of
             'the .Text
             If (eline = .GetLineFromCharIndex(.Text.Length)) Then
                 'End Of String!
-                lineIndex = (.Text.Length - .SelectionStart)
+                newLength = (.Text.Length - .SelectionStart)
             Else
-                lineIndex = (.GetFirstCharIndexFromLine(CInt(eline + 1)) - 1 - .SelectionStart)
+                newLength = (.GetFirstCharIndexFromLine(CInt(eline + 1)) - 1 - .SelectionStart)
             End If
 
             'Select the originally selected text MINUS 2 characters
-            .SelectionLength = lineIndex
+            .SelectionLength = newLength
         End With
     End Sub
 
     Public Sub MultiTab()
         'Define Function Vaiables
-        Dim start As Long
+        Dim selLength As Long
         Dim i As Long
         Dim sline As Long
         Dim eline As Long
         Dim c As Long
         Dim charIndex As Integer
-        Dim lineIndex As Integer
+        Dim newLength As Integer
 
         With RTF
             c = .SelectionStart
-            start = .SelectedText.Length
+            selLength = .SelectedText.Length
             sline = .GetLineFromCharIndex(c)
-            eline = .GetLineFromCharIndex(c + start - 1)
+            eline = .GetLineFromCharIndex(c + selLength - 1)
 
             ' A selection spanning several lines gets one tab per line and is reselected
             ' whole. Otherwise the selection, or the empty caret, is replaced by a single tab.
@@ -1418,18 +1418,18 @@ Keep_Searching:
 
                 .SelectionStart = .GetFirstCharIndexFromLine(CInt(sline))
                 'Loop through the string until there is a line break
-                'the 'lineIndex' variable stores this information
+                'the 'newLength' variable stores this information
                 If (eline = .GetLineFromCharIndex(.Text.Length)) Then
                     'End Of String!
-                    lineIndex = (.Text.Length - .SelectionStart)
+                    newLength = (.Text.Length - .SelectionStart)
                 Else
-                    lineIndex = (.GetFirstCharIndexFromLine(CInt(eline + 1)) - 1 - .SelectionStart)
+                    newLength = (.GetFirstCharIndexFromLine(CInt(eline + 1)) - 1 - .SelectionStart)
 
                 End If
 
                 'This code selects the lines that were previously selected, including the added tabs
-                'The 'lineIndex' variable determines how many characters the selection should contain
-                .SelectionLength = lineIndex
+                'The 'newLength' variable determines how many characters the selection should contain
+                .SelectionLength = newLength
             Else
                 .SelectedText = vbTab
             End If
@@ -1445,20 +1445,20 @@ Keep_Searching:
         If (RTF.SelectionLength = 0) Then Exit Sub
 
         'Define Function Vaiables
-        Dim start As Long
+        Dim selLength As Long
         Dim i As Long
         Dim sline As Long
         Dim eline As Long
         Dim c As Long
         Dim charIndex As Integer
-        Dim lineIndex As Integer
+        Dim newLength As Integer
 
         'Get selection length and position
         With RTF
             c = .SelectionStart
-            start = .SelectedText.Length
+            selLength = .SelectedText.Length
             sline = .GetLineFromCharIndex(c)
-            eline = .GetLineFromCharIndex(c + start - 1)
+            eline = .GetLineFromCharIndex(c + selLength - 1)
 
 
             If (sline < eline) Then
@@ -1488,17 +1488,17 @@ Keep_Searching:
             .SelectionStart = .GetFirstCharIndexFromLine(CInt(sline))
             'This will determine how many characters need to be selected by looking
             'for the first newline character after the last line of code being edited.
-            'Sets the 'lineIndex' variable. Will not go further than the bottom of
+            'Sets the 'newLength' variable. Will not go further than the bottom of
             'the .Text
             If (eline = .GetLineFromCharIndex(.Text.Length)) Then
                 'End Of String!
-                lineIndex = (.Text.Length - .SelectionStart)
+                newLength = (.Text.Length - .SelectionStart)
             Else
-                lineIndex = (.GetFirstCharIndexFromLine(CInt(eline + 1)) - 1 - .SelectionStart)
+                newLength = (.GetFirstCharIndexFromLine(CInt(eline + 1)) - 1 - .SelectionStart)
             End If
 
             'Select the originally selected lines without the removed tabs
-            .SelectionLength = lineIndex
+            .SelectionLength = newLength
         End With
     End Sub
 
