@@ -137,7 +137,6 @@ Partial Public Class frmMain
 
     Private Sub RO_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RO1.Click, RO2.Click, RO3.Click, RO4.Click, RO5.Click
         Dim RO As System.Windows.Forms.ToolStripMenuItem = sender
-        Dim id As Integer = Mid(RO.Name, 3, 1)
         ' A file already open in another window, matched by exact path, is not opened a second
         ' time.
         For i As Integer = 0 To Me.MdiChildren.Length - 1

@@ -9,24 +9,22 @@ Module modLockWindowUpdate
     ''' So nothing will be updated.
     ''' </summary>
     Public Sub LockUpdate(ByVal LockIt As Boolean)
-        Dim lngRet As Long
         If LockIt Then
             ' Locking the desktop window stops drawing for every window. Passing 0 releases the
             ' lock, and only one window can be locked at a time.
-            lngRet = LockWindowUpdate(GetDesktopWindow)
+            LockWindowUpdate(GetDesktopWindow)
         Else
-            lngRet = LockWindowUpdate(0&)
+            LockWindowUpdate(0&)
         End If
     End Sub
     ''' <summary>
     ''' Locks only the window with the given handle.
     ''' </summary>
     Public Sub LockUpdate(ByVal LockIt As Boolean, ByVal hWnd As Integer)
-        Dim lngRet As Long
         If LockIt Then
-            lngRet = LockWindowUpdate(hWnd)
+            LockWindowUpdate(hWnd)
         Else
-            lngRet = LockWindowUpdate(0&)
+            LockWindowUpdate(0&)
         End If
     End Sub
 
