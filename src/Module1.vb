@@ -52,11 +52,12 @@ End Module
 
 Partial Public Class TreeViewDataAccess
     ''' <summary>
-    ''' PopulateTree clears both before each load. ToTreeNode sets tn to the last node marked
-    ''' Selected, and PopulateTree sets n to the index of the last selected root.
+    ''' PopulateTree clears both before each load. ToTreeNode sets SelectedTreeNode to the last
+    ''' node marked Selected, and PopulateTree sets SelectedRootIndex to the index of the last
+    ''' selected root.
     ''' </summary>
-    Public Shared n As Integer
-    Public Shared tn As TreeNode
+    Public Shared SelectedRootIndex As Integer
+    Public Shared SelectedTreeNode As TreeNode
 
     '//////////////////////////////////////////////////
     '// Save/Load
@@ -109,7 +110,7 @@ Partial Public Class TreeViewDataAccess
 
         ''' <summary>
         ''' Builds the node and its children recursively. A node marked Selected is recorded in the
-        ''' shared tn.
+        ''' shared SelectedTreeNode.
         ''' </summary>
         Public Function ToTreeNode() As TreeNode
             Dim node As New TreeNode(Text, ImageIndex, SelectedImageIndex)
@@ -123,7 +124,7 @@ Partial Public Class TreeViewDataAccess
                 node.Expand()
             End If
             If Selected = True Then
-                tn = node
+                SelectedTreeNode = node
             End If
 
             ' A null or empty child array means a leaf.
@@ -155,26 +156,26 @@ Partial Public Class TreeViewDataAccess
             If Nodes Is Nothing Then Return
             If Nodes.Length = 0 Then Return
 
-            n = -1
-            tn = Nothing
+            SelectedRootIndex = -1
+            SelectedTreeNode = Nothing
             treeview.BeginUpdate()
 
             For iX = 0 To Nodes.Length - 1
                 treeview.Nodes.Add(Nodes(iX).ToTreeNode)
                 If Nodes(iX).Selected = True Then
-                    tn = Nodes(iX).ToTreeNode
-                    n = iX
+                    SelectedTreeNode = Nodes(iX).ToTreeNode
+                    SelectedRootIndex = iX
                 End If
             Next
 
             treeview.EndUpdate()
 
-            ' A selected child node takes precedence. Otherwise the root at index n is selected,
-            ' and an n of -1 selects nothing.
-            If Not tn Is Nothing AndAlso tn.Level > 0 Then
-                treeview.SelectedNode = tn
-            ElseIf n > -1 Then
-                treeview.SelectedNode = treeview.Nodes(n)
+            ' A selected child node takes precedence. Otherwise the root at SelectedRootIndex is
+            ' selected, and -1 selects nothing.
+            If Not SelectedTreeNode Is Nothing AndAlso SelectedTreeNode.Level > 0 Then
+                treeview.SelectedNode = SelectedTreeNode
+            ElseIf SelectedRootIndex > -1 Then
+                treeview.SelectedNode = treeview.Nodes(SelectedRootIndex)
             End If
 
         End Sub
