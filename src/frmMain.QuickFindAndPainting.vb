@@ -12,10 +12,10 @@ Partial Public Class frmMain
             ' Searching from the end of the current selection lets repeated clicks step past the
             ' match just selected. Find selects what it finds and returns -1 when there is no
             ' match.
-            Dim ind2 As Integer = doc.RTB.Find(txtQF.Text, doc.RTB.SelectionStart + doc.RTB.SelectionLength, doc.RTB.Text.Length, RichTextBoxFinds.None)
-            If ind2 = -1 Then
+            Dim matchPos As Integer = doc.RTB.Find(txtQF.Text, doc.RTB.SelectionStart + doc.RTB.SelectionLength, doc.RTB.Text.Length, RichTextBoxFinds.None)
+            If matchPos = -1 Then
                 ' Wraps to the top of the document after the last match.
-                ind2 = doc.RTB.Find(txtQF.Text, 0, doc.RTB.Text.Length, RichTextBoxFinds.None)
+                matchPos = doc.RTB.Find(txtQF.Text, 0, doc.RTB.Text.Length, RichTextBoxFinds.None)
             End If
         End If
     End Sub
@@ -25,22 +25,22 @@ Partial Public Class frmMain
         If doc Is Nothing = False Then
             With doc.RTB
                 Dim findstart As Long = .SelectionStart
-                Dim ind2 As Long = 0
+                Dim matchPos As Long = 0
                 ' InStrRev throws on a start of 0, so a caret at the very beginning goes straight
                 ' to the wrap-around search. Option Compare Text makes InStrRev ignore case, as
                 ' Find does without MatchCase.
-                If findstart > 0 Then ind2 = InStrRev(.Text, txtQF.Text, findstart)
-                If ind2 = 0 Then
+                If findstart > 0 Then matchPos = InStrRev(.Text, txtQF.Text, findstart)
+                If matchPos = 0 Then
                     ' wrap around
-                    If .Text.Length > 0 Then ind2 = InStrRev(.Text, txtQF.Text, .Text.Length)
-                    If ind2 Then
+                    If .Text.Length > 0 Then matchPos = InStrRev(.Text, txtQF.Text, .Text.Length)
+                    If matchPos Then
                         ' InStrRev returns a 1-based position and 0 for no match, while
                         ' SelectionStart is 0-based.
-                        .SelectionStart = ind2 - 1
+                        .SelectionStart = matchPos - 1
                         .SelectionLength = txtQF.Text.Length
                     End If
                 Else
-                    .SelectionStart = ind2 - 1
+                    .SelectionStart = matchPos - 1
                     .SelectionLength = txtQF.Text.Length
                 End If
             End With
