@@ -229,13 +229,13 @@ Public Class frmDoc
         If ShowIntelToolStripMenuItem.Tag <> "" Then
             ' This finds nodes at any depth whose Name equals the word, and the first hit is
             ' selected.
-            Dim idx() As TreeNode = frmMain.tv1.Nodes.Find(ShowIntelToolStripMenuItem.Tag, True)
-            If Not idx Is Nothing And idx.Length > 0 Then
+            Dim foundNodes() As TreeNode = frmMain.tv1.Nodes.Find(ShowIntelToolStripMenuItem.Tag, True)
+            If Not foundNodes Is Nothing And foundNodes.Length > 0 Then
                 ' The task pane is opened through its menu item so that the selected node can be
                 ' seen.
                 If Not frmMain.pnl.Visible = True Then frmMain.TaskPToolStripMenuItem.PerformClick()
                 frmMain.tv1.CollapseAll()
-                frmMain.tv1.SelectedNode = idx(0)
+                frmMain.tv1.SelectedNode = foundNodes(0)
                 frmMain.tv1.Focus()
             Else
                 frmMain.tv1.CollapseAll()
